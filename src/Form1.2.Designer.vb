@@ -1,0 +1,62 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents TMenfile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Grid1 As FlexCell.Grid
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Grid2 As FlexCell.Grid
+    Friend WithEvents TMenexcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TButexcel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TMall As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TMselet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents UpmMen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents domMen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mtoMen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Delrmeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Intrmeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Chmeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Achmeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Qnchmeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Copymeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Pastmeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CopyMen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PastMen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolShjch As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolSfieph As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Grid3 As FlexCell.Grid
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Compaper As System.Windows.Forms.ComboBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents Radzx As System.Windows.Forms.RadioButton
+    Friend WithEvents Radhx As System.Windows.Forms.RadioButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Labh As System.Windows.Forms.Label
+    Friend WithEvents Labw As System.Windows.Forms.Label
+    Friend WithEvents Texh As System.Windows.Forms.TextBox
+    Friend WithEvents Buttc As System.Windows.Forms.Button
+    Friend WithEvents TMprint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CopyMItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PastMItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Labinfo As System.Windows.Forms.Label
+    Friend WithEvents Texw As System.Windows.Forms.TextBox
+    Friend WithEvents DelMItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZdbhMItem As System.Windows.Forms.ToolStripMenuItem
+
+End Class
