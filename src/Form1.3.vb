@@ -553,6 +553,10 @@ Partial Public Class Form1
     End Sub
 
 
+    Private Sub Comfont_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comfont.SelectedIndexChanged
+        setfont("n")
+    End Sub
+
     Private Sub Sizecom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sizecom.SelectedIndexChanged
         setfont("s")
     End Sub
