@@ -1,0 +1,241 @@
+Imports System.IO
+Imports NPOI.HSSF.UserModel
+
+''' <summary>纸张、会场布置、编座号、填充、会场文件、打印预览和导出（任务 7 至 13）。</summary>
+Public Class VenueTests
+
+    Private Shared ReadOnly Property G() As FlexCell.Grid
+        Get
+            Return F.Grid3
+        End Get
+    End Property
+
+    ''' <summary>打开会场页，纵向 A4，新建空会场。</summary>
+    Private Shared Sub NewVenue()
+        F.TabControl1.SelectedIndex = 1
+        F.Radzx.Checked = True
+        F.Compaper.Text = "A4"
+        F.TButnewfile.PerformClick()
+    End Sub
+
+    ''' <summary>在 Grid3 上选中一个区域后点菜单项，如同右键菜单。</summary>
+    Private Shared Sub OnSeats(ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer, ByVal item As ToolStripItem)
+        G.Range(r1, c1, r2, c2).SelectCells()
+        item.PerformClick()
+    End Sub
+
+    ''' <summary>第 10、11 行上五个会场座位，每个 4 列宽，间隔 1 列。</summary>
+    Private Shared Sub FiveSeats()
+        For k As Integer = 0 To 4
+            OnSeats(10, 10 + k * 5, 11, 13 + k * 5, F.SehMItem)
+        Next
+        G.Range(10, 10, 11, 33).SelectCells()
+    End Sub
+
+    Private Shared Function RowTexts() As String()
+        Return Enumerable.Range(0, 5).Select(Function(k) G.Cell(10, 10 + k * 5).Text).ToArray
+    End Function
+
+    <Fact>
+    Public Sub Job7_PaperFromPrinterSizesTheVenue()
+        Run(Sub()
+                NewVenue()
+                Assert.Contains("A4", F.Compaper.Items.Cast(Of String))
+                Assert.Equal({"209", "296"}, {F.Texw.Text, F.Texh.Text})
+                Assert.InRange(G.Rows * G.DefaultRowHeight, khpzcxt.mmtoxsY(296) - 5, khpzcxt.mmtoxsY(296) + 5)
+                Assert.Equal("A4", G.Cell(1, 1).Tag)
+
+                F.Radhx.Checked = True
+                Assert.Equal({"296", "209"}, {F.Texw.Text, F.Texh.Text})
+                F.Button1.PerformClick()
+                Assert.True(G.PageSetup.Landscape)
+                Assert.InRange(G.Rows * G.DefaultRowHeight, khpzcxt.mmtoxsY(209) - 5, khpzcxt.mmtoxsY(209) + 5)
+                NewVenue()
+                Assert.Equal({"209", "296"}, {F.Texw.Text, F.Texh.Text})
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job8_LayOutMoveCopyCutDeleteAndFormatSeats()
+        Run(Sub()
+                NewVenue()
+                OnSeats(10, 10, 12, 15, F.SehMItem)
+                Assert.Equal({"B-1", "1"}, {G.Cell(10, 10).Comment, G.Cell(10, 10).Text})
+                Assert.True(G.Cell(12, 15).MergeCell)
+                Assert.False(G.Cell(13, 15).MergeCell)
+                OnSeats(20, 10, 22, 15, F.SehMItemzxt)
+                Assert.Equal("A-1", G.Cell(20, 10).Comment)
+
+                G.Cell(11, 12).SetFocus()
+                F.Butright.PerformClick()
+                Assert.Equal("B-1", G.Cell(10, 11).Comment)
+                Assert.False(G.Cell(10, 10).MergeCell)
+                Assert.True(G.Cell(12, 16).MergeCell)
+                F.NuUpDown1.Value = 8
+                Using d = Answer(DialogResult.OK)
+                    F.Butboot.PerformClick()
+                    Assert.Equal("下面有座位，不能移动了！", d.Texts(0))
+                End Using
+                F.NuUpDown1.Value = 1
+                Assert.Equal("B-1", G.Cell(10, 11).Comment)
+
+                OnSeats(10, 11, 10, 11, F.CopyMItem)
+                OnSeats(30, 10, 30, 10, F.PastMItem)
+                Assert.Equal("B-1", G.Cell(30, 10).Comment)
+                Assert.True(G.Cell(32, 15).MergeCell)
+                OnSeats(30, 10, 30, 10, F.CutMItem)
+                Assert.Equal("", G.Cell(30, 10).Comment)
+                Assert.False(G.Cell(30, 10).MergeCell)
+                OnSeats(40, 10, 40, 10, F.PastMItem)
+                Assert.Equal("B-1", G.Cell(40, 10).Comment)
+                OnSeats(40, 10, 40, 10, F.DelMItem)
+                Assert.Equal({"", ""}, {G.Cell(40, 10).Comment, G.Cell(40, 10).Text})
+                Assert.False(G.Cell(41, 12).MergeCell)
+
+                G.Range(20, 10, 20, 10).SelectCells()
+                Dim wasBold As Boolean = F.bolBut.Checked
+                F.bolBut.PerformClick()
+                Assert.Equal(Not wasBold, G.Cell(20, 10).FontBold)
+                F.Sizecom.SelectedIndex = F.Sizecom.Items.IndexOf("14")
+                Assert.Equal(14.0!, G.Cell(20, 10).FontSize)
+                F.Comfont.SelectedIndex = F.Comfont.Items.Count - 1
+                Assert.Equal(F.Comfont.Items(F.Comfont.Items.Count - 1), G.Cell(20, 10).FontName)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job9_NumberRowCentreOutAndEmptySeats()
+        Run(Sub()
+                NewVenue()
+                FiveSeats()
+                Using d = Answer("1")
+                    F.ZdbhMItem.PerformClick()
+                End Using
+                Assert.Equal({"4", "2", "1", "3", "5"}, RowTexts())
+                Assert.Equal("B-4", G.Cell(10, 10).Comment)
+                Using d = Answer("1")
+                    F.ZdbhlefMItem.PerformClick()
+                End Using
+                Assert.Equal({"5", "3", "1", "2", "4"}, RowTexts())
+
+                G.Range(10, 15, 10, 15).SelectCells()
+                Using d = Answer(DialogResult.Yes, DialogResult.Yes)
+                    F.NulzwMenuItem.PerformClick()
+                End Using
+                Assert.Equal({"4", "0", "1", "2", "3"}, RowTexts())
+
+                G.Range(30, 10, 31, 33).SelectCells()
+                Using d = Answer(DialogResult.OK)
+                    F.ZdbhMItem.PerformClick()
+                    Assert.Equal("请选择一行座位再进行自动编号！", d.Texts(0))
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job10_FillInSeatOrderAndClear()
+        Run(Sub()
+                NameListTests.LoadNames()
+                F.TMall.PerformClick()
+                NewVenue()
+                FiveSeats()
+                Using d = Answer("1")
+                    F.ZdbhMItem.PerformClick()
+                End Using
+                F.Radzc.Checked = True
+                Using d = Answer(DialogResult.Yes, DialogResult.OK)
+                    F.Buttc.PerformClick()
+                    Assert.Contains("会场入座：[3]人", d.Texts(0))
+                    Assert.StartsWith("软件还没注册", d.Texts(1))
+                End Using
+                Assert.Equal({"", "李四*", "张*", "王*", ""}, RowTexts())
+                Assert.False(F.Buttc.Enabled)
+                F.Butdeltc.PerformClick()
+                Assert.Equal({"4", "2", "1", "3", "5"}, RowTexts())
+                Assert.True(F.Buttc.Enabled)
+                Assert.Equal("开会排座次系统（未注册）", F.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job10_FillSeatsUnitTogether()
+        Run(Sub()
+                NameListTests.LoadNames()
+                F.TMall.PerformClick()
+                F.Grid2.Cell(1, 1).Text = "某单位"
+                F.Grid2.Cell(1, 2).Text = "3"
+                NewVenue()
+                FiveSeats()
+                Using d = Answer("1")
+                    F.ZdbhMItem.PerformClick()
+                End Using
+                F.Radyq.Checked = True
+                Using d = Answer(DialogResult.Yes, DialogResult.OK)
+                    F.TcMenuItem.PerformClick()
+                End Using
+                F.Radzc.Checked = True
+                Assert.Equal({"王*", "李四*", "某单*", "某单*", "某单*"}, RowTexts())
+                F.QcMenuItem.PerformClick()
+                Assert.Equal({"4", "2", "1", "3", "5"}, RowTexts())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job11_SaveAndOpenVenue()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & ".hcb")
+        Run(Sub()
+                NewVenue()
+                OnSeats(10, 10, 11, 13, F.SehMItem)
+                OnSeats(20, 10, 21, 13, F.SehMItemzxt)
+                Using d = Answer(path)
+                    F.TButsave.PerformClick()
+                End Using
+                NewVenue()
+                Assert.False(G.Cell(10, 10).MergeCell)
+                F.Compaper.Text = ""
+                Using d = Answer(path)
+                    F.TButhczw.PerformClick()
+                End Using
+                Assert.Equal({"B-1", "A-1"}, {G.Cell(10, 10).Comment, G.Cell(20, 10).Comment})
+                Assert.True(G.Cell(21, 13).MergeCell)
+                Assert.Equal("A4", F.Compaper.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job12_PrintPreviewOpensAndCloses()
+        Run(Sub()
+                NewVenue()
+                OnSeats(10, 10, 11, 13, F.SehMItem)
+                Using d = Answer(DialogResult.Cancel)
+                    F.TMprint.PerformClick()
+                    Assert.Single(d.Texts)
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job13_ExportSeatingChartToExcel()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & ".xls")
+        Run(Sub()
+                NewVenue()
+                OnSeats(10, 10, 11, 13, F.SehMItem)
+                Using d = Answer(path)
+                    F.PztoexcelMenuItem.PerformClick()
+                End Using
+                Using fs As New FileStream(path, FileMode.Open, FileAccess.Read)
+                    Dim sh = New HSSFWorkbook(fs).GetSheet("Sheet1")
+                    Assert.Equal("1", sh.GetRow(9).GetCell(9).StringCellValue)
+                    Assert.Equal("J10:M11", sh.GetMergedRegion(0).FormatAsString)
+                End Using
+
+                Dim before As Byte() = File.ReadAllBytes(path)
+                Using d = Answer(path, DialogResult.Yes, DialogResult.OK)
+                    F.PztoexcelMenuItem.PerformClick()
+                    Assert.StartsWith("已有文件：", d.Texts.Last)
+                End Using
+                Assert.Equal(before, File.ReadAllBytes(path))
+            End Sub)
+    End Sub
+
+End Class
