@@ -863,7 +863,7 @@ Namespace FlexCell
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim w As Integer = ClientSize.Width - If(vbar.Visible, vbar.Width, 0)
-            DrawCells(e.Graphics, cols1(0).Width, rowH, topRow, Rows - 1, True)
+            DrawCells(e.Graphics, cols1(0).Width, rowH, topRow, Math.Min(Rows - 1, topRow + VisibleRows()), True)
             Using pen As New Pen(gColor), back As New SolidBrush(SystemColors.Control), sf As New StringFormat
                 sf.Alignment = StringAlignment.Center
                 sf.LineAlignment = StringAlignment.Center
@@ -891,10 +891,8 @@ Namespace FlexCell
         ''' 画第 top 到 last 行的数据单元格：网格线、文字、复选框、边框；screen 为 True 时还画选择区域。
         ''' </summary>
         Private Sub DrawCells(ByVal g As Graphics, ByVal x0 As Integer, ByVal y0 As Integer, ByVal top As Integer, ByVal last As Integer, ByVal screen As Boolean)
-            Dim bottom As Single = g.VisibleClipBounds.Bottom
             Using pen As New Pen(gColor), sf As New StringFormat, selBrush As New SolidBrush(Color.FromArgb(60, SystemColors.Highlight))
                 For r As Integer = top To last
-                    If y0 + (r - top) * rowH > bottom Then Exit For
                     For c As Integer = 1 To Cols - 1
                         Dim mi As Integer = MergeAt(r, c)
                         '合并区域只由左上角画；区域起点在首个可见行之上时由首个可见行代画
@@ -1129,8 +1127,19 @@ Namespace FlexCell
                     nextRow = last + 1
                     e.HasMorePages = nextRow < Rows
                 End Sub
-            Using dlg As New PrintPreviewDialog
-                dlg.Document = pd
+            '预览窗口自带“打印”按钮，直接交给打印机
+            Using dlg As New Form, bar As New ToolStrip, view As New PrintPreviewControl
+                dlg.Text = "打印预览"
+                dlg.Size = New Size(800, 600)
+                view.Dock = DockStyle.Fill
+                view.Document = pd
+                bar.Items.Add("打印", Nothing, Sub()
+                                                 pd.PrintController = New StandardPrintController '预览用过的文档要换回打印机
+                                                 pd.Print()
+                                             End Sub)
+                bar.Items.Add("关闭", Nothing, Sub() dlg.Close())
+                dlg.Controls.Add(view)
+                dlg.Controls.Add(bar)
                 dlg.ShowDialog()
             End Using
         End Sub
