@@ -599,8 +599,8 @@ Partial Public Class Form1
             y = Grid3.Selection.LastRow
             Dim m, h As Integer
             ' The selection span in cells is converted from pixels to millimetres for display.
-            m = xstommX((x - j) * Grid3.Column(.Col).Width)
-            h = xstommY((y - i) * Grid3.DefaultRowHeight)
+            m = xstommX((x - j + 1) * Grid3.Column(.Col).Width)
+            h = xstommY((y - i + 1) * Grid3.DefaultRowHeight)
             Dim atn As String = .Comment
             Dim mx As String = ""
             If atn <> "" Then
@@ -621,12 +621,6 @@ Partial Public Class Form1
                 stf = stf & "座次号：[" & avex(1) & "]" & hcf
             End If
 
-            If Grid3.PageSetup.Landscape = True Then
-                Dim atw As Integer
-                atw = pw
-                pw = ph
-                ph = atw
-            End If
             Try
                 stf = stf & "宽：[" & m & "]mm" & hcf
                 stf = stf & "高：[" & h & "]mm" & hcf

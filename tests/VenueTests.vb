@@ -78,6 +78,10 @@ Public Class VenueTests
                 End Using
                 F.NuUpDown1.Value = 1
                 Assert.Equal("B-1", G.Cell(10, 11).Comment)
+                GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                Dim w As Integer = khpzcxt.xstommX(6 * G.Column(11).Width), h As Integer = khpzcxt.xstommY(3 * G.DefaultRowHeight)
+                Assert.Equal("座位信息" & vbCrLf & "类型：[座位-会场]" & vbCrLf & "座次号：[1]" & vbCrLf & "宽：[" & w & "]mm" & vbCrLf & "高：[" & h & "]mm" & vbCrLf &
+                             "最多：[" & 209 \ w & "]列" & vbCrLf & "最多：[" & 296 \ h & "]排" & vbCrLf, F.Labinfo.Text)
 
                 OnSeats(10, 11, 10, 11, F.CopyMItem)
                 OnSeats(30, 10, 30, 10, F.PastMItem)
@@ -199,6 +203,7 @@ Public Class VenueTests
                 Assert.Equal({"B-1", "A-1"}, {G.Cell(10, 10).Comment, G.Cell(20, 10).Comment})
                 Assert.True(G.Cell(21, 13).MergeCell)
                 Assert.Equal("A4", F.Compaper.Text)
+                Assert.Equal({"209", "296"}, {F.Texw.Text, F.Texh.Text})
             End Sub)
     End Sub
 
