@@ -152,7 +152,7 @@ Partial Public Class Form1
             ' number when the others are used up.
             sheredjzw.Add(ijty)
         End With
-        et1 = "主席台入座：[" & zcytty - 1 & "]人" & hcf & "会场入座：[" & ijty - 1 & "]人" & hcf & "共入座：[" & ijty - 1 + yew - 1 & "]人" & hcf & hcf & "填充吗？"
+        et1 = "主席台入座：[" & zcytty - 1 & "]人" & hcf & "会场入座：[" & ijty - 1 & "]人" & hcf & "共入座：[" & ijty - 1 + zcytty - 1 & "]人" & hcf & hcf & "填充吗？"
         If MsgBox(et1, MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return
         With Grid3
             .AutoRedraw = False
@@ -222,10 +222,9 @@ Partial Public Class Form1
                 ddsesi = .Cell(i, 3).BooleanValue
                 If ddsesi = False Then Continue For
                 bjgj = .Cell(i, 4).Text
-                ' In this mode a podium row takes one podium seat whatever its count, and its name
-                ' is stored unmasked.
+                ' In this mode a podium row takes one podium seat whatever its count.
                 If bjgj = "主席台" Then
-                    chtbb1.Add(.Cell(i, 1).Text, zcytty)
+                    chtbb1.Add(wwww, zcytty)
                     zcytty = zcytty + 1
                 Else
                     If rk = 1 Then

@@ -168,17 +168,21 @@ Public Class VenueTests
                 F.TMall.PerformClick()
                 F.Grid2.Cell(1, 1).Text = "某单位"
                 F.Grid2.Cell(1, 2).Text = "3"
+                F.Grid2.Cell(3, 4).Text = "主席台"
                 NewVenue()
                 FiveSeats()
                 Using d = Answer("1")
                     F.ZdbhMItem.PerformClick()
                 End Using
+                OnSeats(20, 10, 21, 13, F.SehMItemzxt)
                 F.Radyq.Checked = True
                 Using d = Answer(DialogResult.Yes, DialogResult.OK)
                     F.TcMenuItem.PerformClick()
+                    Assert.StartsWith("主席台入座：[1]人" & vbCrLf & "会场入座：[4]人" & vbCrLf & "共入座：[5]人", d.Texts(0))
                 End Using
                 F.Radzc.Checked = True
-                Assert.Equal({"王*", "李四*", "某单*", "某单*", "某单*"}, RowTexts())
+                Assert.Equal({"", "李四*", "某单*", "某单*", "某单*"}, RowTexts())
+                Assert.Equal("王*", G.Cell(20, 10).Text)
                 F.QcMenuItem.PerformClick()
                 Assert.Equal({"4", "2", "1", "3", "5"}, RowTexts())
             End Sub)
