@@ -3,7 +3,8 @@
 set -e -o pipefail
 cd "$(dirname "$0")"
 dotnet build tests/khpzcxt.Tests.vbproj -v q -nologo
-runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: *//')
+runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 export MONO_IOMAP=all
 rc=0
 xvfb-run -a mono "$runner" tests/bin/Debug/net48/khpzcxt.Tests.dll -noshadow -noappdomain | tee /tmp/khpzcxt-tests.log || rc=$?

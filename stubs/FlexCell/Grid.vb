@@ -3,6 +3,7 @@
 ' 第 0 行和第 0 列是固定表头；合并区域按左上角单元格绘制。文件格式为本替身自有格式。
 Imports System.Drawing
 Imports System.Drawing.Printing
+Imports System.Linq
 Imports System.Windows.Forms
 Imports System.Runtime.Serialization.Formatters.Binary
 
@@ -891,6 +892,7 @@ Namespace FlexCell
         ''' 画第 top 到 last 行的数据单元格：网格线、文字、复选框、边框；screen 为 True 时还画选择区域。
         ''' </summary>
         Private Sub DrawCells(ByVal g As Graphics, ByVal x0 As Integer, ByVal y0 As Integer, ByVal top As Integer, ByVal last As Integer, ByVal screen As Boolean)
+            Dim borders As New List(Of Action)
             Using pen As New Pen(gColor), sf As New StringFormat, selBrush As New SolidBrush(Color.FromArgb(60, SystemColors.Highlight))
                 For r As Integer = top To last
                     For c As Integer = 1 To Cols - 1
@@ -911,7 +913,7 @@ Namespace FlexCell
                             sf.LineAlignment = StringAlignment.Center
                             sf.FormatFlags = If(d.WrapText, 0, StringFormatFlags.NoWrap)
                             Dim s As String = d.Text
-                            If d.Orientation = TextOrientationEnum.txtVerticalLtR Then s = String.Join(vbLf, s.ToCharArray)
+                            If d.Orientation = TextOrientationEnum.txtVerticalLtR Then s = String.Join(vbLf, s.Select(Function(ch) ch.ToString).ToArray)
                             Using b As New SolidBrush(d.ForeColor)
                                 g.DrawString(s, GetFont(d), b, rc, sf)
                             End Using
@@ -919,11 +921,14 @@ Namespace FlexCell
                         If screen AndAlso d.Comment <> "" AndAlso CommentIndicatorColor <> Color.White Then
                             g.FillPolygon(New SolidBrush(CommentIndicatorColor), {New Point(rc.Right - 5, rc.Top), New Point(rc.Right, rc.Top), New Point(rc.Right, rc.Top + 5)})
                         End If
-                        DrawBorders(g, r, c, rc, mi)
+                        Dim br As Integer = r, bc As Integer = c, brc As Rectangle = rc, bmi As Integer = mi
+                        borders.Add(Sub() DrawBorders(g, br, bc, brc, bmi))
                         If screen And r >= selR1 And r <= selR2 And c >= selC1 And c <= selC2 Then g.FillRectangle(selBrush, rc)
                     Next
                 Next
             End Using
+            '边框最后画，不让相邻单元格的网格线盖住
+            borders.ForEach(Sub(a) a())
             If screen AndAlso actR >= top AndAlso actR > 0 AndAlso actC > 0 Then
                 g.DrawRectangle(Pens.Black, CellRect(actR, actC, x0, y0, top))
             End If
