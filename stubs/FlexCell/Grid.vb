@@ -452,7 +452,7 @@ Namespace FlexCell
             editor.Visible = False
             editor.BorderStyle = BorderStyle.None
             vbar.Dock = DockStyle.Right
-            Controls.Add(editor)
+            vbar.TabStop = False
             Controls.Add(vbar)
             Rows = 10
             Cols = 5
@@ -592,7 +592,6 @@ Namespace FlexCell
                     AddHandler cb.SelectionChangeCommitted, Sub() If cb.Visible Then SetText(editR, editC, cb.Text) : HideCombo(cb)
                     AddHandler cb.DropDownClosed, Sub() HideCombo(cb)
                     combos(col) = cb
-                    Controls.Add(cb)
                 End If
                 Return combos(col)
             End Get
@@ -953,8 +952,8 @@ Namespace FlexCell
 
 #Region "鼠标与键盘"
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
-            EndEdit()
             Focus()
+            EndEdit()
             Dim p As Point = HitTest(e.Location)
             If p.Y = 0 And p.X > 0 Then
                 SelectRange(1, p.X, Rows - 1, p.X, 1, p.X)
@@ -1031,19 +1030,26 @@ Namespace FlexCell
                 Case CellTypeEnum.ComboBox
                     RaiseEvent ComboDropDown(Me, New ComboDropDownEventArgs(actC))
                     Dim cb As ComboBox = ComboBox(actC)
-                    cb.Bounds = rc
+                    Place(cb, rc)
                     cb.SelectedIndex = cb.Items.IndexOf(cells(actR)(actC).Text)
                     cb.Visible = True
                     cb.Focus()
                     cb.DroppedDown = True
                 Case Else
                     editor.Font = GetFont(cells(actR)(actC))
-                    editor.Bounds = rc
+                    Place(editor, rc)
                     editor.Text = If(typed, cells(actR)(actC).Text)
                     editor.Visible = True
                     editor.Focus()
                     editor.SelectionStart = editor.Text.Length
             End Select
+        End Sub
+
+        ''' <summary>编辑框放在表格的容器里、盖在单元格上，这样编辑结束后表格能重新得到键盘焦点。</summary>
+        Private Sub Place(ByVal box As Control, ByVal rc As Rectangle)
+            If box.Parent IsNot Parent Then Parent.Controls.Add(box)
+            box.Bounds = New Rectangle(rc.X + Left, rc.Y + Top, rc.Width, rc.Height)
+            box.BringToFront()
         End Sub
 
         Private Sub EndEdit()
@@ -1059,13 +1065,8 @@ Namespace FlexCell
         End Sub
 
         Private Sub editor_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles editor.KeyDown
-            If e.KeyCode = Keys.Enter Then
-                EndEdit()
-                Focus()
-            ElseIf e.KeyCode = Keys.Escape Then
-                editor.Visible = False
-                Focus()
-            End If
+            If e.KeyCode = Keys.Escape Then editor.Text = cells(editR)(editC).Text
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Escape Then Focus()
         End Sub
 
         Private Sub editor_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles editor.Leave
