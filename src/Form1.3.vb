@@ -728,8 +728,8 @@ Partial Public Class Form1
             Radhx.Checked = Grid3.PageSetup.Landscape
             Grid3.AutoRedraw = True
             ophcpt = pt
-            Texw.Text = Int(Grid3.PageSetup.PaperSize.Width * 2.54 / 10)
-            Texh.Text = Int(Grid3.PageSetup.PaperSize.Height * 2.54 / 10)
+            Texw.Text = Int(If(Grid3.PageSetup.Landscape, Grid3.PageSetup.PaperSize.Height, Grid3.PageSetup.PaperSize.Width) * 2.54 / 10)
+            Texh.Text = Int(If(Grid3.PageSetup.Landscape, Grid3.PageSetup.PaperSize.Width, Grid3.PageSetup.PaperSize.Height) * 2.54 / 10)
         Catch ex As Exception
 
         End Try

@@ -208,6 +208,18 @@ Public Class VenueTests
                 Assert.True(G.Cell(21, 13).MergeCell)
                 Assert.Equal("A4", F.Compaper.Text)
                 Assert.Equal({"209", "296"}, {F.Texw.Text, F.Texh.Text})
+
+                F.Radhx.Checked = True
+                F.Button1.PerformClick()
+                Using d = Answer(path.Replace(".hcb", "-2.hcb"))
+                    F.TButsave.PerformClick()
+                End Using
+                NewVenue()
+                Using d = Answer(path.Replace(".hcb", "-2.hcb"))
+                    F.TButhczw.PerformClick()
+                End Using
+                Assert.True(F.Radhx.Checked)
+                Assert.Equal({"296", "209"}, {F.Texw.Text, F.Texh.Text})
             End Sub)
     End Sub
 
