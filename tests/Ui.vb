@@ -46,18 +46,6 @@ Friend Module Ui
         If failure IsNot Nothing Then Throw New Exception(failure.ToString, failure)
     End Sub
 
-    ''' <summary>打开会场页并新建一个空会场。</summary>
-    Friend Sub NewVenue()
-        F.TabControl1.SelectedIndex = 1
-        F.TButnewfile.PerformClick()
-    End Sub
-
-    ''' <summary>在 Grid3 上选中一个区域后点菜单项，如同右键菜单。</summary>
-    Friend Sub OnSeats(ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer, ByVal item As ToolStripItem)
-        F.Grid3.Range(r1, c1, r2, c2).SelectCells()
-        item.PerformClick()
-    End Sub
-
     ''' <summary>
     ''' 依次回答接下来弹出的对话框。回答可以是 DialogResult（消息框）、String（输入框的文字或文件框的路径）
     ''' 或 Action(Of Form)（操作程序自己的对话框）。Texts 记下每个对话框的消息。没有回答可用的对话框按取消关闭。
