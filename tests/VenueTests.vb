@@ -223,15 +223,75 @@ Public Class VenueTests
             End Sub)
     End Sub
 
+    ''' <summary>在打印预览里点“打印”，返回 cups-pdf 写出的 PDF 中每个词的方框（pdftotext -bbox，磅）；preview 取回预览生成的第一页。</summary>
+    Private Shared Function PrintFromPreview(ByRef preview As Drawing.Image) As String
+        Dim pdfDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim start As Date = Date.Now.AddSeconds(-1)
+        Dim shown As Drawing.Image = Nothing
+        Using d = Answer(New Action(Of Form)(Sub(dlg)
+                             Dim doc = dlg.Controls.OfType(Of PrintPreviewControl).First.Document
+                             Dim pc As New Drawing.Printing.PreviewPrintController
+                             doc.PrintController = pc
+                             doc.Print()
+                             shown = pc.GetPreviewPageInfo()(0).Image
+                             dlg.Controls.OfType(Of ToolStrip).First.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "打印").PerformClick()
+                             dlg.Close()
+                         End Sub))
+            F.TMprint.PerformClick()
+            Assert.Equal({"打印预览"}, d.Texts)
+        End Using
+        preview = shown
+        For i As Integer = 1 To 150
+            Dim pdf As String = If(Directory.Exists(pdfDir), Directory.GetFiles(pdfDir, "*.pdf").FirstOrDefault(Function(x) File.GetLastWriteTime(x) > start), Nothing)
+            If pdf IsNot Nothing Then
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+                    Dim text As String = p.StandardOutput.ReadToEnd
+                    p.WaitForExit()
+                    '还没写完的 PDF 读不出来，等下一轮
+                    If p.ExitCode = 0 Then
+                        File.Delete(pdf)
+                        Return text
+                    End If
+                End Using
+            End If
+            Threading.Thread.Sleep(200)
+        Next
+        Throw New TimeoutException("cups-pdf 没有写出 PDF")
+    End Function
+
+    ''' <summary>PDF 中的词 word 的中心落在第 r 行第 c 列起、h 行 w 列的座位里（会场无页边距，屏幕像素按 dpx 换算成磅）。</summary>
+    Private Shared Sub AssertPrintedInSeat(ByVal bbox As String, ByVal word As String, ByVal r As Integer, ByVal c As Integer, ByVal h As Integer, ByVal w As Integer)
+        Dim m = Text.RegularExpressions.Regex.Match(bbox, "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)"" yMax=""([\d.]+)"">" & word & "<")
+        Assert.True(m.Success, word & " 没有打印出来：" & bbox)
+        Dim pt As Func(Of Integer, Double) = Function(px) px * 72 / khpzcxt.dpx
+        Dim x0 As Integer = Enumerable.Range(1, c - 1).Sum(Function(i) G.Column(i).Width)
+        Dim cx As Double = (CDbl(m.Groups(1).Value) + CDbl(m.Groups(3).Value)) / 2, cy As Double = (CDbl(m.Groups(2).Value) + CDbl(m.Groups(4).Value)) / 2
+        Assert.InRange(cx, pt(x0), pt(x0 + w * G.Column(c).Width))
+        Assert.InRange(cy, pt((r - 1) * G.DefaultRowHeight), pt((r - 1 + h) * G.DefaultRowHeight))
+    End Sub
+
     <Fact>
-    Public Sub Job12_PrintPreviewOpensAndCloses()
+    Public Sub Job12_PrintPreviewPrintsCellTextInBothOrientations()
+        Dim preview As Drawing.Image = Nothing
         Run(Sub()
                 NewVenue()
-                OnSeats(10, 10, 11, 13, F.SehMItem)
-                Using d = Answer(DialogResult.Cancel)
-                    F.TMprint.PerformClick()
-                    Assert.Single(d.Texts)
+                FiveSeats()
+                Using d = Answer("1")
+                    F.ZdbhMItem.PerformClick()
                 End Using
+                Dim bbox As String = PrintFromPreview(preview)
+                Assert.Matches("<page width=""59\d\.", bbox)
+                Assert.True(preview.Height > preview.Width)
+                AssertPrintedInSeat(bbox, "4", 10, 10, 2, 4)
+                AssertPrintedInSeat(bbox, "5", 10, 30, 2, 4)
+
+                F.Radhx.Checked = True
+                F.TButnewfile.PerformClick()
+                OnSeats(20, 50, 21, 53, F.SehMItemzxt)
+                bbox = PrintFromPreview(preview)
+                Assert.Matches("<page width=""84\d\.", bbox)
+                Assert.True(preview.Width > preview.Height)
+                AssertPrintedInSeat(bbox, "1", 20, 50, 2, 4)
             End Sub)
     End Sub
 

@@ -1121,9 +1121,23 @@ Namespace FlexCell
             End Using
             Dim nextRow As Integer = 1
             AddHandler pd.BeginPrint, Sub() nextRow = 1
+            'Mono 的预览按纸张的纵向尺寸生成页面：横向时预览改用转过来的纸张
+            AddHandler pd.QueryPageSettings,
+                Sub(sender As Object, e As QueryPageSettingsEventArgs)
+                    If pd.PrintController.IsPreview And e.PageSettings.Landscape Then
+                        Dim p As PaperSize = e.PageSettings.PaperSize
+                        e.PageSettings.PaperSize = New PaperSize(p.PaperName, p.Height, p.Width)
+                        e.PageSettings.Landscape = False
+                    End If
+                End Sub
             AddHandler pd.PrintPage,
                 Sub(sender As Object, e As PrintPageEventArgs)
                     Dim b As Rectangle = e.MarginBounds
+                    'Mono 在打印机上按磅放置文字而不管 PageUnit：改用磅为单位，线条和文字才对得上
+                    If Not pd.PrintController.IsPreview Then
+                        e.Graphics.PageUnit = GraphicsUnit.Point
+                        e.Graphics.ScaleTransform(0.72!, 0.72!)
+                    End If
                     e.Graphics.TranslateTransform(b.Left, b.Top)
                     e.Graphics.ScaleTransform(100.0! / dpi.Width, 100.0! / dpi.Height)
                     Dim perPage As Integer = Math.Max(CInt(Math.Floor(b.Height * dpi.Height / 100 / rowH)), 1)
