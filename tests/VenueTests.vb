@@ -24,12 +24,15 @@ Public Class VenueTests
         item.PerformClick()
     End Sub
 
-    ''' <summary>第 10、11 行上五个会场座位，每个 4 列宽，间隔 1 列。</summary>
+    ''' <summary>第 10、11 行上五个会场座位，每个 4 列宽，间隔 1 列；选中这一行，从 1 起自动编座号（左右）。</summary>
     Private Shared Sub FiveSeats()
         For k As Integer = 0 To 4
             OnSeats(10, 10 + k * 5, 11, 13 + k * 5, F.SehMItem)
         Next
         G.Range(10, 10, 11, 33).SelectCells()
+        Using d = Answer("1")
+            F.ZdbhMItem.PerformClick()
+        End Using
     End Sub
 
     Private Shared Function RowTexts() As String()
@@ -112,9 +115,6 @@ Public Class VenueTests
         Run(Sub()
                 NewVenue()
                 FiveSeats()
-                Using d = Answer("1")
-                    F.ZdbhMItem.PerformClick()
-                End Using
                 Assert.Equal({"4", "2", "1", "3", "5"}, RowTexts())
                 Assert.Equal("B-4", G.Cell(10, 10).Comment)
                 Using d = Answer("1")
@@ -143,9 +143,6 @@ Public Class VenueTests
                 F.TMall.PerformClick()
                 NewVenue()
                 FiveSeats()
-                Using d = Answer("1")
-                    F.ZdbhMItem.PerformClick()
-                End Using
                 F.Radzc.Checked = True
                 Using d = Answer(DialogResult.Yes, DialogResult.OK)
                     F.Buttc.PerformClick()
@@ -171,9 +168,6 @@ Public Class VenueTests
                 F.Grid2.Cell(3, 4).Text = "主席台"
                 NewVenue()
                 FiveSeats()
-                Using d = Answer("1")
-                    F.ZdbhMItem.PerformClick()
-                End Using
                 OnSeats(20, 10, 21, 13, F.SehMItemzxt)
                 F.Radyq.Checked = True
                 Using d = Answer(DialogResult.Yes, DialogResult.OK)
@@ -276,9 +270,6 @@ Public Class VenueTests
         Run(Sub()
                 NewVenue()
                 FiveSeats()
-                Using d = Answer("1")
-                    F.ZdbhMItem.PerformClick()
-                End Using
                 Dim bbox As String = PrintFromPreview(preview)
                 Assert.Matches("<page width=""59\d\.", bbox)
                 Assert.True(preview.Height > preview.Width)
