@@ -56,15 +56,14 @@ Partial Public Class Form1
             Formexcel.ShowDialog()
         Else
 
-            ' Load errors are ignored, so the list keeps its previous contents while the status
-            ' bar still shows fbt.
+            ' A load error is shown, and the list keeps its previous contents.
             Try
                 extable = GetExcelToDataTableBySheet(fbt, ybt)
                 ' DataTable is a reference type, so sxtable and extable refer to the same table.
                 sxtable = extable
                 Grid1.SetDataBinding(extable)
             Catch ex As Exception
-
+                MsgBox("读取Excel失败：" & ex.Message)
             End Try
         End If
         ToolSfieph.Text = fbt
@@ -141,8 +140,8 @@ Partial Public Class Form1
             If flg = True Then
                 Grid2.AddItem("", True)
             End If
-            ' Focus moves to the row after the last name written.
-            Grid2.Cell(x + 1, 1).SetFocus()
+            ' Focus moves to the row after the last name written, or stays on the last row.
+            Grid2.Cell(Math.Min(x + 1, Grid2.Rows - 1), 1).SetFocus()
             tjchs()
         Catch ex As Exception
 
@@ -194,7 +193,8 @@ Partial Public Class Form1
             End If
             Grid2.AutoRedraw = True
             Grid2.Refresh()
-            Grid2.Cell(x + 1, 1).SetFocus()
+            Grid2.Cell(Math.Min(x + 1, Grid2.Rows - 1), 1).SetFocus()
+            tjchs()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -31,7 +31,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Moves the selected seat by the step in NuUpDown1 in direction op ("u", "d", "l" or "r"). The
     ''' move is refused when the row or column the seat would enter already holds a merged cell, so
-    ''' seats never overlap.
+    ''' seats never overlap, and when the step would take the seat past the edge of the grid.
     ''' </summary>
     Private Sub movezw(ByVal op As String) '操作座位的函数
         Dim i, j As Integer
@@ -50,7 +50,7 @@ Partial Public Class Form1
         ' A step below 1 is treated as 1, so a move always shifts by at least one cell.
         If ca < 1 Then ca = 1
         If op = "u" Then
-            If i = 1 Then
+            If i - ca < 1 Then
                 MsgBox("已经到最顶了")
                 Exit Sub
             Else
@@ -68,7 +68,7 @@ Partial Public Class Form1
             End If
         End If
         If op = "d" Then
-            If tr = Grid3.Rows - 1 Then
+            If tr + ca > Grid3.Rows - 1 Then
                 MsgBox("已经到最底了")
                 Exit Sub
             Else
@@ -85,7 +85,7 @@ Partial Public Class Form1
             End If
         End If
         If op = "l" Then
-            If j = 1 Then
+            If j - ca < 1 Then
                 MsgBox("已经到最 左边了")
                 Exit Sub
             Else
@@ -100,7 +100,7 @@ Partial Public Class Form1
             End If
         End If
         If op = "r" Then
-            If ra = Grid3.Cols - 1 Then
+            If ra + ca > Grid3.Cols - 1 Then
                 MsgBox("已经到最右边了")
                 Exit Sub
             Else
@@ -261,7 +261,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Numbers an odd row outward from the centre, with the start number in the middle. Values step
     ''' down by 2 from tmax = zws - 2 + ixh until one above the start, then jump to the start and
-    ''' step up by 2. Example: start 1 with 5 seats, left to right, gives 4, 2, 1, 3, 5.
+    ''' step up by 2. A row of one seat starts at tmax = ixh, so its seat gets the start number.
+    ''' Example: start 1 with 5 seats, left to right, gives 4, 2, 1, 3, 5.
     ''' </summary>
     Private Sub zhds(ByVal zws As Integer, ByVal ar As Integer) '从左到右，从下到上排列的座号
         Dim t As Integer '座号增长值
@@ -273,7 +274,7 @@ Partial Public Class Form1
         ixh = Val(InputBox("请输入本行的起始座位号：" + hcf + "下面文本框中的默认起始号是根据上行自动生成，请认真核对", "", maxhh + 1))
         ' A cancelled prompt or non-numeric text gives Val 0, so nothing is numbered.
         If ixh < 1 Then Exit Sub
-        tmax = zws - 2 + ixh
+        tmax = Math.Max(zws - 2, 0) + ixh
         ixhkh = 0
         kh = ""
         tii = 0
@@ -312,7 +313,7 @@ Partial Public Class Form1
         darr = Grid3.Selection
         ixh = Val(InputBox("请输入本行的起始座位号：" + hcf + "下面文本框中的默认起始号是根据上行自动生成，请认真核对", "", maxhh + 1))
         If ixh < 1 Then Exit Sub
-        tmax = zws - 2 + ixh
+        tmax = Math.Max(zws - 2, 0) + ixh
         ixhkh = 0
         kh = ""
         tii = 0
@@ -522,9 +523,10 @@ Partial Public Class Form1
             tc = Grid3.Selection.FirstCol
             Grid3.AutoRedraw = False
             Dim cd As New ColorDialog()
-            ' The colour dialog is shown only for "c", the only case that reads cd.Color.
+            ' The colour dialog is shown only for "c", the only case that reads cd.Color. A cancelled
+            ' dialog clears s, so no cell is changed.
             If s = "c" Then
-                cd.ShowDialog()
+                If cd.ShowDialog() <> DialogResult.OK Then s = ""
             End If
             ' The right-hand side is a comparison, so each of these lines inverts the button's
             ' checked state before it is applied to the cells.
@@ -672,15 +674,13 @@ Partial Public Class Form1
                     End If
                 Else
                     fp = opmdpt
-                    ' File.Copy without an overwrite flag throws when the target exists, so the
-                    ' current list file is deleted before the copy.
-                    If System.IO.File.Exists(fp) Then System.IO.File.Delete(fp)
                 End If
             End If
 
             If fp = "" Then Exit Sub
             Grid2.SaveFile(namestr)
-            System.IO.File.Copy(namestr, fp)
+            ' The current list file is overwritten only by the copy, after the new one is written.
+            System.IO.File.Copy(namestr, fp, True)
         Catch ex As Exception
             MsgBox("保存失败")
         End Try
@@ -711,7 +711,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Opens a venue file and refills the paper controls from it. The paper name comes from the Tag
-    ''' of cell (1,1); orientation and size come from the page setup. Errors are ignored silently.
+    ''' of cell (1,1); orientation and size come from the page setup. On an error redraw is turned
+    ''' back on and a message is shown.
     ''' </summary>
     Private Sub ophc()
         Try
@@ -731,7 +732,8 @@ Partial Public Class Form1
             Texw.Text = Int(If(Grid3.PageSetup.Landscape, Grid3.PageSetup.PaperSize.Height, Grid3.PageSetup.PaperSize.Width) * 2.54 / 10)
             Texh.Text = Int(If(Grid3.PageSetup.Landscape, Grid3.PageSetup.PaperSize.Width, Grid3.PageSetup.PaperSize.Height) * 2.54 / 10)
         Catch ex As Exception
-
+            Grid3.AutoRedraw = True
+            MsgBox("打开失败")
         End Try
     End Sub
 

@@ -161,8 +161,9 @@ Partial Public Class Form1
             Dim j1 As Integer = 0
             Dim f1 As Integer = 1
             ' Groups the hall ("B") seat numbers of each grid row in column order, so a unit can
-            ' carry on to the next row when it reaches a row end.
-            For r = 1 To .Rows - 1
+            ' carry on to the next row when it reaches a row end. r runs one past the last row, so
+            ' that the last row holding seats is flushed too.
+            For r = 1 To .Rows
                 For c = 1 To .Cols - 1
                     ' At the first column of a new row, the previous row that held seat cells is
                     ' flushed. Its leftmost and rightmost hall numbers go to nenwjzw and its comma
@@ -183,7 +184,7 @@ Partial Public Class Form1
                             isnettr = ""
                         End If
                     End If
-                    If .Cell(r, c).MergeCell = True And .Cell(r, c).Comment <> "" Then
+                    If r < .Rows AndAlso .Cell(r, c).MergeCell = True AndAlso .Cell(r, c).Comment <> "" Then
                         etaa2 = .Cell(r, c).Comment.Substring(0, 1)
                         chahc = .Cell(r, c).IntegerValue
                         If etaa2 = "B" Then
@@ -222,11 +223,12 @@ Partial Public Class Form1
                 ddsesi = .Cell(i, 3).BooleanValue
                 If ddsesi = False Then Continue For
                 bjgj = .Cell(i, 4).Text
-                ' In this mode a podium row takes one podium seat whatever its count.
+                ' In this mode a podium row takes one podium seat whatever its count. A row marked
+                ' neither podium nor hall is skipped, as it is not counted above.
                 If bjgj = "主席台" Then
                     chtbb1.Add(wwww, zcytty)
                     zcytty = zcytty + 1
-                Else
+                ElseIf bjgj = "会场" Then
                     If rk = 1 Then
                         ' A single attendee gets the lowest free hall seat.
                         yuty2 = sheredjzw.Item(0)
@@ -251,9 +253,9 @@ Partial Public Class Form1
                             ElseIf ijm > 1 Then
                                 ' After a row end, the next member goes to minmun, the lowest free
                                 ' seat of that next row, instead of stepping from the previous
-                                ' seat.
+                                ' seat. With no free seat there, it takes the lowest free seat.
                                 If panduan Then
-                                    yuty2 = minmun
+                                    yuty2 = If(sheredjzw.Contains(minmun), minmun, sheredjzw.Item(0))
                                     If yuty2 = maxgj Then
                                         zhazding = 1
                                     Else
@@ -263,8 +265,10 @@ Partial Public Class Form1
                                     sheredjzw.Remove(yuty2)
                                 Else
                                     ' Example: a unit of three starting at seat 5 with step 2 gets
-                                    ' 5, 7 and 9.
+                                    ' 5, 7 and 9. A stepped seat that is taken or missing gives way
+                                    ' to the lowest free seat, so every member is seated.
                                     yuty2 = yuty2 + zhazding
+                                    If Not sheredjzw.Contains(yuty2) Then yuty2 = sheredjzw.Item(0)
                                     If sheredjzw.Contains(yuty2) Then
                                         chtaa1.Add(wwww, yuty2)
                                         sheredjzw.Remove(yuty2)
@@ -431,8 +435,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Keeps the front of a name and turns the rest into asterisks: 2 characters keep 1, 3 or 4
-    ''' keep 2, 5 keep 3, and longer names keep Length / 2.
+    ''' Keeps the front of a name and turns the rest into asterisks: 1 or 2 characters keep 1, 3
+    ''' or 4 keep 2, 5 keep 3, and longer names keep Length / 2.
     ''' </summary>
     Private Function zstr(ByVal s As String) As String
 
@@ -447,7 +451,7 @@ Partial Public Class Form1
             Return ""
         Else
             If f2 < 2 Then
-                q = 2
+                q = 1
             Else
                 If f2 = 3 Then
                     q = 2
@@ -473,7 +477,8 @@ Partial Public Class Form1
     End Function
 
     ''' <summary>
-    ''' Undoes a fill by copying each seat cell's Tag, its seat number, back into its text.
+    ''' Undoes a fill by copying each seat cell's Tag, its seat number, back into its text. A seat
+    ''' with no Tag has not been filled and keeps its text.
     ''' </summary>
     Private Sub hctcmen()
         Dim unts As String = ""
@@ -482,7 +487,7 @@ Partial Public Class Form1
             .AutoRedraw = False
             For r = 1 To .Rows - 1
                 For c = 1 To .Cols - 1
-                    If .Cell(r, c).MergeCell = True And .Cell(r, c).Comment <> "" Then
+                    If .Cell(r, c).MergeCell = True And .Cell(r, c).Comment <> "" And .Cell(r, c).Tag <> "" Then
                         .Cell(r, c).Text = .Cell(r, c).Tag
                     End If
                 Next
@@ -501,9 +506,10 @@ Partial Public Class Form1
         If Radyq.Checked Then
             temendw()
         End If
-        ' Fill stays disabled after a run because the seat numbers now sit only in Tag. The clear
-        ' commands restore them and enable it again.
+        ' Fill stays disabled after a run, in the button and the menu, because the seat numbers now
+        ' sit only in Tag. The clear commands restore them and enable it again.
         Buttc.Enabled = False
+        TcMenuItem.Enabled = False
         cechan = True
     End Sub
 
@@ -513,6 +519,7 @@ Partial Public Class Form1
         hctcmen()
         cechan = True
         Buttc.Enabled = True
+        TcMenuItem.Enabled = True
     End Sub
 
     ''' <summary>
@@ -621,6 +628,7 @@ Partial Public Class Form1
             temendw()
         End If
         Buttc.Enabled = False
+        TcMenuItem.Enabled = False
         cechan = True
     End Sub
 
@@ -629,6 +637,7 @@ Partial Public Class Form1
         hctcmen()
         cechan = True
         Buttc.Enabled = True
+        TcMenuItem.Enabled = True
     End Sub
 
     Private Sub AMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AMenuItem.Click

@@ -99,7 +99,8 @@ Partial Public Class Form1
 
 
         ' Collects the removed numbers of every empty seat whose comment starts with B, across the
-        ' whole grid.
+        ' whole grid. A Tag of 0 marks a seat whose number was already taken out by an earlier
+        ' renumbering, so it is not counted again.
         For i As Integer = 1 To Grid3.Cols - 1
             For j As Integer = 1 To Grid3.Rows - 1
 
@@ -108,7 +109,7 @@ Partial Public Class Form1
                     xzh = Grid3.Cell(j, i).IntegerValue
                     tj = Grid3.Cell(j, i).Comment.Substring(0, 1)
 
-                    If tj = "B" And xzh = 0 Then
+                    If tj = "B" And xzh = 0 And Val(Grid3.Cell(j, i).Tag) > 0 Then
 
                         rna = rna & Grid3.Cell(j, i).Tag & ","
                         untb.Add(Grid3.Cell(j, i).Tag)
@@ -140,7 +141,8 @@ Partial Public Class Form1
                     tj = Grid3.Cell(j, i).Comment.Substring(0, 1)
 
                     ' Each B seat moves down by the count of removed numbers below it, e.g. with 3
-                    ' and 5 removed, seat 7 becomes 5 and seat 4 becomes 3. Empty seats stay 0.
+                    ' and 5 removed, seat 7 becomes 5 and seat 4 becomes 3. Empty seats stay 0, and
+                    ' their Tag becomes 0 because their number is now taken out.
                     cou = 0
 
                     If tj = "B" Then
@@ -154,7 +156,7 @@ Partial Public Class Form1
                             Grid3.Cell(j, i).Text = xzh - cou
 
                         ElseIf xzh = 0 Then
-
+                            Grid3.Cell(j, i).Tag = 0
                         End If
 
                     End If

@@ -7,8 +7,6 @@ Public Class Formexcel
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
 
-        Me.DialogResult = System.Windows.Forms.DialogResult.OK
-
         If Labexpl.Text = "" Then
             MsgBox("没有选择Excel文件！")
             Exit Sub
@@ -22,8 +20,8 @@ Public Class Formexcel
         Try
 
 
-            ' If reading the sheet throws, the error is swallowed, the rest is skipped and the
-            ' dialog closes with the previous table still bound.
+            ' If reading the sheet throws, the error is shown and the dialog stays open with the
+            ' previous table still bound.
             extable = GetExcelToDataTableBySheet(Labexpl.Text, Comyy.Text)
             sxtable = extable
             Form1.Grid1.SetDataBinding(extable)
@@ -36,9 +34,13 @@ Public Class Formexcel
 
 
             Form1.ToolSfieph.Text = fbt
+            ' OK is the result only once the sheet is loaded; setting it closes the dialog.
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
 
         Catch ex As Exception
+            MsgBox("读取Excel失败：" & ex.Message)
+            Exit Sub
         End Try
 
 

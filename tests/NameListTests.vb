@@ -61,18 +61,24 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job2_OkWithoutFileIsRefused()
+    Public Sub Job2_OkWithoutFileOrWithUnreadableSheetIsRefused()
+        Dim xls As String = MakeXls()
         Run(Sub()
                 F.Grid1.Rows = 1
-                Using d = Answer(New Action(Of Form)(Sub(x)
-                                                         DirectCast(x, khpzcxt.Formexcel).Labexpl.Text = ""
-                                                         DirectCast(x, khpzcxt.Formexcel).OK_Button.PerformClick()
-                                                     End Sub),
-                                 DialogResult.OK)
-                    F.TMenexcel.PerformClick()
-                    Assert.Equal("没有选择Excel文件！", d.Texts(1))
-                End Using
-                Assert.Equal(1, F.Grid1.Rows)
+                '没选文件、工作表读不出：提示后对话框仍开着，由取消关闭
+                For Each c In {Tuple.Create("", "名单", "没有选择Excel文件！"), Tuple.Create(xls, "没有的表", "读取Excel失败：")}
+                    Using d = Answer(New Action(Of Form)(Sub(x)
+                                                             DirectCast(x, khpzcxt.Formexcel).Labexpl.Text = c.Item1
+                                                             DirectCast(x, khpzcxt.Formexcel).Comyy.Text = c.Item2
+                                                             DirectCast(x, khpzcxt.Formexcel).OK_Button.PerformClick()
+                                                         End Sub),
+                                     DialogResult.OK,
+                                     New Action(Of Form)(Sub(x) DirectCast(x, khpzcxt.Formexcel).Cancel_Button.PerformClick()))
+                        F.TMenexcel.PerformClick()
+                        Assert.StartsWith(c.Item3, d.Texts(1))
+                    End Using
+                    Assert.Equal(1, F.Grid1.Rows)
+                Next
             End Sub)
     End Sub
 

@@ -86,6 +86,20 @@ Public Class VenueTests
                 Assert.Equal("座位信息" & vbCrLf & "类型：[座位-会场]" & vbCrLf & "座次号：[1]" & vbCrLf & "宽：[" & w & "]mm" & vbCrLf & "高：[" & h & "]mm" & vbCrLf &
                              "最多：[" & 209 \ w & "]列" & vbCrLf & "最多：[" & 296 \ h & "]排" & vbCrLf, F.Labinfo.Text)
 
+                '步长越过表格边缘：提示，座位不动
+                OnSeats(G.Rows - 3, G.Cols - 4, G.Rows - 2, G.Cols - 2, F.SehMItem)
+                For Each m In {Tuple.Create(F.Buttop, 10, 10, 11, "已经到最顶了"), Tuple.Create(F.Butleft, 11, 10, 11, "已经到最 左边了"),
+                               Tuple.Create(F.Butboot, 2, G.Rows - 3, G.Cols - 4, "已经到最底了"), Tuple.Create(F.Butright, 2, G.Rows - 3, G.Cols - 4, "已经到最右边了")}
+                    G.Cell(m.Item3, m.Item4).SetFocus()
+                    F.NuUpDown1.Value = m.Item2
+                    Using d = Answer(DialogResult.OK)
+                        m.Item1.PerformClick()
+                        Assert.Equal({m.Item5}, d.Texts)
+                    End Using
+                    Assert.Equal("B-1", G.Cell(m.Item3, m.Item4).Comment)
+                Next
+                F.NuUpDown1.Value = 1
+
                 OnSeats(10, 11, 10, 11, F.CopyMItem)
                 OnSeats(30, 10, 30, 10, F.PastMItem)
                 Assert.Equal("B-1", G.Cell(30, 10).Comment)
@@ -107,6 +121,11 @@ Public Class VenueTests
                 Assert.Equal(14.0!, G.Cell(20, 10).FontSize)
                 F.Comfont.SelectedIndex = F.Comfont.Items.Count - 1
                 Assert.Equal(F.Comfont.Items(F.Comfont.Items.Count - 1), G.Cell(20, 10).FontName)
+                G.Cell(20, 10).ForeColor = Drawing.Color.Red
+                Using d = Answer(DialogResult.Cancel)
+                    F.ColBut.PerformClick()
+                End Using
+                Assert.Equal(Drawing.Color.Red, G.Cell(20, 10).ForeColor)
             End Sub)
     End Sub
 
@@ -127,6 +146,22 @@ Public Class VenueTests
                     F.NulzwMenuItem.PerformClick()
                 End Using
                 Assert.Equal({"4", "0", "1", "2", "3"}, RowTexts())
+                '再空一个座位：先前已调整过的空座位不再计入
+                G.Range(10, 25, 10, 25).SelectCells()
+                Using d = Answer(DialogResult.Yes, DialogResult.Yes)
+                    F.NulzwMenuItem.PerformClick()
+                End Using
+                Assert.Equal({"3", "0", "1", "0", "2"}, RowTexts())
+
+                '只有一个座位的一行得到起始号
+                OnSeats(40, 10, 41, 13, F.SehMItem)
+                For Each item In {F.ZdbhMItem, F.ZdbhlefMItem}
+                    G.Range(40, 10, 41, 33).SelectCells()
+                    Using d = Answer("7")
+                        item.PerformClick()
+                    End Using
+                    Assert.Equal("7", G.Cell(40, 10).Text)
+                Next
 
                 G.Range(30, 10, 31, 33).SelectCells()
                 Using d = Answer(DialogResult.OK)
@@ -141,16 +176,25 @@ Public Class VenueTests
         Run(Sub()
                 NameListTests.LoadNames()
                 F.TMall.PerformClick()
+                F.Grid2.Cell(3, 1).Text = "王"
                 NewVenue()
                 FiveSeats()
+                '没有填充过就清除：座号不变
+                F.Butdeltc.PerformClick()
+                Assert.Equal({"4", "2", "1", "3", "5"}, RowTexts())
                 F.Radzc.Checked = True
                 Using d = Answer(DialogResult.Yes, DialogResult.OK)
                     F.Buttc.PerformClick()
                     Assert.Contains("会场入座：[3]人", d.Texts(0))
                     Assert.StartsWith("软件还没注册", d.Texts(1))
                 End Using
-                Assert.Equal({"", "李四*", "张*", "王*", ""}, RowTexts())
+                Assert.Equal({"", "李四*", "张*", "王", ""}, RowTexts())
                 Assert.False(F.Buttc.Enabled)
+                '填充后菜单里的填充入座也不能再用
+                Using d = Answer()
+                    F.TcMenuItem.PerformClick()
+                    Assert.Empty(d.Texts)
+                End Using
                 F.Butdeltc.PerformClick()
                 Assert.Equal({"4", "2", "1", "3", "5"}, RowTexts())
                 Assert.True(F.Buttc.Enabled)
@@ -179,6 +223,39 @@ Public Class VenueTests
                 Assert.Equal("王*", G.Cell(20, 10).Text)
                 F.QcMenuItem.PerformClick()
                 Assert.Equal({"4", "2", "1", "3", "5"}, RowTexts())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job10_FillUnitOnToTheLastRowAndPastMissingSeats()
+        Run(Sub()
+                NameListTests.LoadNames()
+                F.TMall.PerformClick()
+                F.Grid2.Cell(2, 1).Text = "某单位"
+                F.Grid2.Cell(3, 4).Text = ""
+                NewVenue()
+                FiveSeats()
+                '表格最后一行上的三个座位，从 6 起编号：7 6 8
+                Dim last As Integer = G.Rows - 1
+                For k As Integer = 0 To 2
+                    OnSeats(last, 10 + k * 5, last, 13 + k * 5, F.SehMItem)
+                Next
+                G.Range(last, 10, last, 23).SelectCells()
+                Using d = Answer("6")
+                    F.ZdbhMItem.PerformClick()
+                End Using
+                F.Radyq.Checked = True
+                '单位从第 10 行排尾接到最后一行；步进或排尾之后没有空座号的人坐最小的空座号；没有位置的王五不入座
+                For Each c In {Tuple.Create("4", ""), Tuple.Create("5", "某单*")}
+                    F.Grid2.Cell(2, 2).Text = c.Item1
+                    Using d = Answer(DialogResult.Yes, DialogResult.OK)
+                        F.Buttc.PerformClick()
+                    End Using
+                    Assert.Equal({"某单*", "某单*", "张*", "某单*", ""}, RowTexts())
+                    Assert.Equal({c.Item2, "某单*", ""}, Enumerable.Range(0, 3).Select(Function(k) G.Cell(last, 10 + k * 5).Text))
+                    F.Butdeltc.PerformClick()
+                Next
+                F.Radzc.Checked = True
             End Sub)
     End Sub
 
