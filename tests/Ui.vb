@@ -18,18 +18,21 @@ Friend Module Ui
     End Property
 
     Friend Sub Run(ByVal body As Action)
-        If uiThread Is Nothing Then
-            uiThread = New Thread(Sub()
-                                      F.Show()
-                                      Application.DoEvents()
-                                      While True
-                                          work.Take()()
-                                      End While
-                                  End Sub)
-            uiThread.IsBackground = True
-            uiThread.SetApartmentState(ApartmentState.STA)
-            uiThread.Start()
-        End If
+        ' xunit runs the test classes in parallel, so only the first caller starts the thread.
+        SyncLock work
+            If uiThread Is Nothing Then
+                uiThread = New Thread(Sub()
+                                          F.Show()
+                                          Application.DoEvents()
+                                          While True
+                                              work.Take()()
+                                          End While
+                                      End Sub)
+                uiThread.IsBackground = True
+                uiThread.SetApartmentState(ApartmentState.STA)
+                uiThread.Start()
+            End If
+        End SyncLock
         Dim failure As Exception = Nothing
         Dim done As New ManualResetEventSlim
         work.Add(Sub()
