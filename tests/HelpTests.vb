@@ -4,7 +4,7 @@ Imports System.IO
 Public Class HelpTests
 
     <Fact>
-    Public Sub Job15_HelpFileStandsBesideTheProgram()
+    Public Sub HelpFileStandsBesideTheProgram()
         Dim chm As String = Path.Combine(Path.GetDirectoryName(GetType(khpzcxt.Form1).Assembly.Location), "khpzxt.chm")
         Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(File.ReadAllBytes(chm), 0, 4))
     End Sub
@@ -21,7 +21,7 @@ Public Class HelpTests
     End Function
 
     <Fact>
-    Public Sub Job16_RegisterRefusesCodesAndStaysUnregistered()
+    Public Sub RegisterRefusesCodesAndStaysUnregistered()
         Run(Sub()
                 Assert.Equal("注册码无效！", Register("ABCD-1234-EFGH")(1))
                 Assert.Equal("ABCD-1234-EFGH", GetSetting("khpzc", "zhuce", "zcm", ""))
@@ -32,7 +32,7 @@ Public Class HelpTests
     End Sub
 
     <Fact>
-    Public Sub Job17_AboutShowsNameVersionAndContact()
+    Public Sub AboutShowsNameVersionAndContact()
         Run(Sub()
                 Dim shown As String = ""
                 Using d = Answer(New Action(Of Form)(Sub(x)

@@ -32,7 +32,7 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job1_StartShowsTabsAndAttendeeHeader()
+    Public Sub StartShowsTabsAndAttendeeHeader()
         Run(Sub()
                 Assert.Equal({"常用名单", "会场与排座"}, F.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray)
                 Assert.Equal({"入座序号", "姓名", "座位数", "参会否", "位置（主席台或会场）"}, Enumerable.Range(0, 5).Select(Function(c) F.Grid2.Cell(0, c).Text).ToArray)
@@ -41,7 +41,7 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job2_ImportExcelThroughDialogAndReload()
+    Public Sub ImportExcelThroughDialogAndReload()
         Dim xls As String = MakeXls()
         Run(Sub()
                 Using d = Answer(New Action(Of Form)(Sub(x) DirectCast(x, khpzcxt.Formexcel).Butexfh.PerformClick()),
@@ -61,7 +61,7 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job2_OkWithoutFileOrWithUnreadableSheetIsRefused()
+    Public Sub OkWithoutFileOrWithUnreadableSheetIsRefused()
         Dim xls As String = MakeXls()
         Run(Sub()
                 F.Grid1.Rows = 1
@@ -91,7 +91,7 @@ Public Class NameListTests
     End Function
 
     <Fact>
-    Public Sub Job3_AddAllSelectedAndPasteIntoAttendeeList()
+    Public Sub AddAllSelectedAndPasteIntoAttendeeList()
         Run(Sub()
                 F.TabControl1.SelectedIndex = 0
                 LoadNames()
@@ -116,7 +116,7 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job4_EditAttendeeList()
+    Public Sub EditAttendeeList()
         Run(Sub()
                 F.TabControl1.SelectedIndex = 0
                 LoadNames()
@@ -161,7 +161,7 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job4_PlaceColumnOffersHallAndPodium()
+    Public Sub PlaceColumnOffersHallAndPodium()
         Run(Sub()
                 F.TabControl1.SelectedIndex = 0
                 F.Grid2.Cell(1, 4).SetFocus()
@@ -171,7 +171,7 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job5_SaveAndOpenAttendeeList()
+    Public Sub SaveAndOpenAttendeeList()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & ".mdc")
         Run(Sub()
                 F.TabControl1.SelectedIndex = 0
@@ -200,7 +200,7 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job6_CountPodiumHallAndTotal()
+    Public Sub CountPodiumHallAndTotal()
         Run(Sub()
                 LoadNames()
                 F.TMall.PerformClick()
@@ -213,7 +213,7 @@ Public Class NameListTests
     End Sub
 
     <Fact>
-    Public Sub Job14_EditMenuCopyPasteDeleteInActiveGrid()
+    Public Sub EditMenuCopyPasteDeleteInActiveGrid()
         Run(Sub()
                 F.TabControl1.SelectedIndex = 0
                 LoadNames()

@@ -40,7 +40,7 @@ Public Class VenueTests
     End Function
 
     <Fact>
-    Public Sub Job7_PaperFromPrinterSizesTheVenue()
+    Public Sub PaperFromPrinterSizesTheVenue()
         Run(Sub()
                 NewVenue()
                 Assert.Contains("A4", F.Compaper.Items.Cast(Of String))
@@ -59,7 +59,7 @@ Public Class VenueTests
     End Sub
 
     <Fact>
-    Public Sub Job8_LayOutMoveCopyCutDeleteAndFormatSeats()
+    Public Sub LayOutMoveCopyCutDeleteAndFormatSeats()
         Run(Sub()
                 NewVenue()
                 OnSeats(10, 10, 12, 15, F.SehMItem)
@@ -130,7 +130,7 @@ Public Class VenueTests
     End Sub
 
     <Fact>
-    Public Sub Job9_NumberRowCentreOutAndEmptySeats()
+    Public Sub NumberRowCentreOutAndEmptySeats()
         Run(Sub()
                 NewVenue()
                 FiveSeats()
@@ -172,7 +172,7 @@ Public Class VenueTests
     End Sub
 
     <Fact>
-    Public Sub Job10_FillInSeatOrderAndClear()
+    Public Sub FillInSeatOrderAndClear()
         Run(Sub()
                 NameListTests.LoadNames()
                 F.TMall.PerformClick()
@@ -203,7 +203,7 @@ Public Class VenueTests
     End Sub
 
     <Fact>
-    Public Sub Job10_FillSeatsUnitTogether()
+    Public Sub FillSeatsUnitTogether()
         Run(Sub()
                 NameListTests.LoadNames()
                 F.TMall.PerformClick()
@@ -227,7 +227,7 @@ Public Class VenueTests
     End Sub
 
     <Fact>
-    Public Sub Job10_FillUnitOnToTheLastRowAndPastMissingSeats()
+    Public Sub FillUnitOnToTheLastRowAndPastMissingSeats()
         Run(Sub()
                 NameListTests.LoadNames()
                 F.TMall.PerformClick()
@@ -260,7 +260,7 @@ Public Class VenueTests
     End Sub
 
     <Fact>
-    Public Sub Job11_SaveAndOpenVenue()
+    Public Sub SaveAndOpenVenue()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & ".hcb")
         Run(Sub()
                 NewVenue()
@@ -342,7 +342,7 @@ Public Class VenueTests
     End Sub
 
     <Fact>
-    Public Sub Job12_PrintPreviewPrintsCellTextInBothOrientations()
+    Public Sub PrintPreviewPrintsCellTextInBothOrientations()
         Dim preview As Drawing.Image = Nothing
         Run(Sub()
                 NewVenue()
@@ -364,7 +364,7 @@ Public Class VenueTests
     End Sub
 
     <Fact>
-    Public Sub Job13_ExportSeatingChartToExcel()
+    Public Sub ExportSeatingChartToExcel()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & ".xls")
         Run(Sub()
                 NewVenue()
