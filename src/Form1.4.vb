@@ -64,15 +64,15 @@ Partial Public Class Form1
     ''' of Radhx swaps the two values.
     ''' </summary>
     Private Sub Radhx_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radhx.CheckedChanged
-        Dim tiii As String = ""
+        Dim t As String = ""
         If Me.Radhx.Checked Then
-            tiii = Texw.Text
+            t = Texw.Text
             Texw.Text = Texh.Text
-            Texh.Text = tiii
+            Texh.Text = t
         Else
-            tiii = Texw.Text
+            t = Texw.Text
             Texw.Text = Texh.Text
-            Texh.Text = tiii
+            Texh.Text = t
         End If
 
     End Sub
@@ -111,49 +111,46 @@ Partial Public Class Form1
 
 
     Private Sub temendw()
-        Dim chtaa1 As New Collection
-        Dim chtbb1 As New Collection
-        Dim chttc1 As New Collection
-        Dim sheredjzw As New ArrayList
-        Dim nenwjzw As New ArrayList
-        Dim sttst As String = ""
-        Dim ijty As Integer = 1
-        Dim zcytty As Integer = 1
-        Dim yew As Integer = 1
-        Dim et1 As String = ""
-        Dim etaa2 As String = ""
-        Dim yuty2 As Integer
-        Dim chahc As Integer = 0
-        Dim isnettr As String = ""
+        Dim hallNames As New Collection
+        Dim podiumNames As New Collection
+        Dim rowTexts As New Collection
+        Dim freeSeats As New ArrayList
+        Dim rowEnds As New ArrayList
+        Dim hallNo As Integer = 1
+        Dim podiumNo As Integer = 1
+        Dim msg As String = ""
+        Dim seatType As String = ""
+        Dim seat As Integer
+        Dim seatNo As Integer = 0
+        Dim rowText As String = ""
         Dim so As Integer
-        Dim siot As Double
-        Dim quqi As Integer
-        Dim gjsnbet() As String
-        Dim sisdetc As String
-        Dim gjqwtr() As String
+        Dim k As Double
+        Dim nextRow() As String
+        Dim oneRow As String
+        Dim rowSeats() As String
         With Grid2
             ' Column 2 is how many seats a row takes and column 4 says hall or podium. Val reads
             ' leading digits, so "3" and "3人" both give 3, and non-numeric text gives 0, which
             ' skips the row.
             For so = 1 To .Rows - 1
                 If .Cell(so, 3).Text = "1" And Val(.Cell(so, 2).Text) > 0 Then
-                    For siot = 1 To Val(.Cell(so, 2).Text)
+                    For k = 1 To Val(.Cell(so, 2).Text)
                         If .Cell(so, 4).Text = "会场" Then
                             ' One number per hall attendee, 1..N ascending. Later steps take
                             ' Item(0) as the lowest free seat, and Remove keeps the rest in order.
-                            sheredjzw.Add(ijty)
-                            ijty = ijty + 1
+                            freeSeats.Add(hallNo)
+                            hallNo = hallNo + 1
                         End If
-                        If .Cell(so, 4).Text = "主席台" Then zcytty = zcytty + 1
+                        If .Cell(so, 4).Text = "主席台" Then podiumNo = podiumNo + 1
                     Next
                 End If
             Next
             ' Leaves one more number than there are hall attendees, so Item(0) still returns a
             ' number when the others are used up.
-            sheredjzw.Add(ijty)
+            freeSeats.Add(hallNo)
         End With
-        et1 = "主席台入座：[" & zcytty - 1 & "]人" & hcf & "会场入座：[" & ijty - 1 & "]人" & hcf & "共入座：[" & ijty - 1 + zcytty - 1 & "]人" & hcf & hcf & "填充吗？"
-        If MsgBox(et1, MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return
+        msg = "主席台入座：[" & podiumNo - 1 & "]人" & hcf & "会场入座：[" & hallNo - 1 & "]人" & hcf & "共入座：[" & hallNo - 1 + podiumNo - 1 & "]人" & hcf & hcf & "填充吗？"
+        If MsgBox(msg, MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return
         With Grid3
             .AutoRedraw = False
             Dim arrlistc As New ArrayList
@@ -166,33 +163,31 @@ Partial Public Class Form1
             For r = 1 To .Rows
                 For c = 1 To .Cols - 1
                     ' At the first column of a new row, the previous row that held seat cells is
-                    ' flushed. Its leftmost and rightmost hall numbers go to nenwjzw and its comma
-                    ' list goes to chttc1.
+                    ' flushed. Its leftmost and rightmost hall numbers go to rowEnds and its comma
+                    ' list goes to rowTexts.
                     If j1 <> r And c = 1 Then
-                        If isnettr <> "" Then
+                        If rowText <> "" Then
                             ' arrlistc(0) is the placeholder 0, so index 1 is the first real seat
                             ' number.
-                            nenwjzw.Add(arrlistc(1))
-                            nenwjzw.Add(arrlistc(arrlistc.Count - 1))
+                            rowEnds.Add(arrlistc(1))
+                            rowEnds.Add(arrlistc(arrlistc.Count - 1))
                             ' Drops the trailing comma so Split later yields no empty element,
                             ' which the Integer loop below could not convert.
-                            isnettr = isnettr.Substring(0, isnettr.Length - 1)
-                            chttc1.Add(isnettr, f1)
+                            rowText = rowText.Substring(0, rowText.Length - 1)
+                            rowTexts.Add(rowText, f1)
                             f1 = f1 + 1
                             arrlistc.Clear()
                             arrlistc.Add(0)
-                            isnettr = ""
+                            rowText = ""
                         End If
                     End If
                     If r < .Rows AndAlso .Cell(r, c).MergeCell = True AndAlso .Cell(r, c).Comment <> "" Then
-                        etaa2 = .Cell(r, c).Comment.Substring(0, 1)
-                        chahc = .Cell(r, c).IntegerValue
-                        If etaa2 = "B" Then
-                            If chahc > 0 Then
-                                If chahc > 0 Then
-                                    arrlistc.Add(chahc)
-                                    isnettr = isnettr & CStr(chahc) & ","
-                                End If
+                        seatType = .Cell(r, c).Comment.Substring(0, 1)
+                        seatNo = .Cell(r, c).IntegerValue
+                        If seatType = "B" Then
+                            If seatNo > 0 Then
+                                arrlistc.Add(seatNo)
+                                rowText = rowText & seatNo & ","
                             End If
                         End If
                         j1 = r
@@ -202,110 +197,110 @@ Partial Public Class Form1
             .AutoRedraw = True
             .Refresh()
         End With
-        yuty2 = 0
-        Dim wwww As String = ""
+        seat = 0
+        Dim person As String = ""
         Dim rk As Integer = 0
-        Dim panduan As Boolean = False
-        Dim ddsesi As Boolean = True
-        Dim bjgj As String = ""
+        Dim onNextRow As Boolean = False
+        Dim attends As Boolean = True
+        Dim place As String = ""
         ' 90000000 is above any seat number, so the first real row minimum replaces it. Both
         ' values only shrink until a seat that is not a row end resets them.
-        Dim minmun As Integer = 90000000
-        Dim maxgj As Integer = 90000000
-        Dim zhazding As Integer = 2
-        zcytty = 1
+        Dim nextRowFree As Integer = 90000000
+        Dim nextRowFirst As Integer = 90000000
+        Dim stepSize As Integer = 2
+        podiumNo = 1
         ieuruew()
         With Grid2
             For i = 1 To .Rows - 1
-                wwww = .Cell(i, 1).Text.Trim
-                wwww = zstr(wwww)
+                person = .Cell(i, 1).Text.Trim
+                person = zstr(person)
                 rk = .Cell(i, 2).IntegerValue
-                ddsesi = .Cell(i, 3).BooleanValue
-                If ddsesi = False Then Continue For
-                bjgj = .Cell(i, 4).Text
+                attends = .Cell(i, 3).BooleanValue
+                If attends = False Then Continue For
+                place = .Cell(i, 4).Text
                 ' In this mode a podium row takes one podium seat whatever its count. A row marked
                 ' neither podium nor hall is skipped, as it is not counted above.
-                If bjgj = "主席台" Then
-                    chtbb1.Add(wwww, zcytty)
-                    zcytty = zcytty + 1
-                ElseIf bjgj = "会场" Then
+                If place = "主席台" Then
+                    podiumNames.Add(person, podiumNo)
+                    podiumNo = podiumNo + 1
+                ElseIf place = "会场" Then
                     If rk = 1 Then
                         ' A single attendee gets the lowest free hall seat.
-                        yuty2 = sheredjzw.Item(0)
+                        seat = freeSeats.Item(0)
                         ' Keys are seat numbers as strings. A number already used raises an
                         ' exception, and this method has no handler for it.
-                        chtaa1.Add(wwww, yuty2)
-                        sheredjzw.Remove(yuty2)
+                        hallNames.Add(person, seat)
+                        freeSeats.Remove(seat)
                     ElseIf rk > 1 Then
                         ' A unit is seated together. The first member takes the lowest free seat
-                        ' and each next one moves by zhazding, which is 2, or 1 when the first
-                        ' seat equals maxgj.
-                        For ijm = 1 To rk
-                            If ijm = 1 Then
-                                yuty2 = sheredjzw.Item(0)
-                                chtaa1.Add(wwww, yuty2)
-                                sheredjzw.Remove(yuty2)
-                                If yuty2 = maxgj Then
-                                    zhazding = 1
+                        ' and each next one moves by stepSize, which is 2, or 1 when the first
+                        ' seat equals nextRowFirst.
+                        For member = 1 To rk
+                            If member = 1 Then
+                                seat = freeSeats.Item(0)
+                                hallNames.Add(person, seat)
+                                freeSeats.Remove(seat)
+                                If seat = nextRowFirst Then
+                                    stepSize = 1
                                 Else
-                                    zhazding = 2
+                                    stepSize = 2
                                 End If
-                            ElseIf ijm > 1 Then
-                                ' After a row end, the next member goes to minmun, the lowest free
-                                ' seat of that next row, instead of stepping from the previous
+                            ElseIf member > 1 Then
+                                ' After a row end, the next member goes to nextRowFree, the lowest
+                                ' free seat of that next row, instead of stepping from the previous
                                 ' seat. With no free seat there, it takes the lowest free seat.
-                                If panduan Then
-                                    yuty2 = If(sheredjzw.Contains(minmun), minmun, sheredjzw.Item(0))
-                                    If yuty2 = maxgj Then
-                                        zhazding = 1
+                                If onNextRow Then
+                                    seat = If(freeSeats.Contains(nextRowFree), nextRowFree, freeSeats.Item(0))
+                                    If seat = nextRowFirst Then
+                                        stepSize = 1
                                     Else
-                                        zhazding = 2
+                                        stepSize = 2
                                     End If
-                                    chtaa1.Add(wwww, yuty2)
-                                    sheredjzw.Remove(yuty2)
+                                    hallNames.Add(person, seat)
+                                    freeSeats.Remove(seat)
                                 Else
                                     ' Example: a unit of three starting at seat 5 with step 2 gets
                                     ' 5, 7 and 9. A stepped seat that is taken or missing gives way
                                     ' to the lowest free seat, so every member is seated.
-                                    yuty2 = yuty2 + zhazding
-                                    If Not sheredjzw.Contains(yuty2) Then yuty2 = sheredjzw.Item(0)
-                                    If sheredjzw.Contains(yuty2) Then
-                                        chtaa1.Add(wwww, yuty2)
-                                        sheredjzw.Remove(yuty2)
+                                    seat = seat + stepSize
+                                    If Not freeSeats.Contains(seat) Then seat = freeSeats.Item(0)
+                                    If freeSeats.Contains(seat) Then
+                                        hallNames.Add(person, seat)
+                                        freeSeats.Remove(seat)
                                     End If
                                     ' A step of 1 is used once, then the step goes back to 2.
-                                    If zhazding = 1 Then
-                                        zhazding = 2
+                                    If stepSize = 1 Then
+                                        stepSize = 2
                                     End If
                                 End If
                             End If
                             ' When a seat is a row end, the unit continues on the row whose list
-                            ' holds yuty2 + 2. maxgj becomes that row's smallest number and minmun
-                            ' its smallest still-free number.
-                            If nenwjzw.Contains(yuty2) = True Then
-                                panduan = True
-                                gjsnbet = New String(0) {}
-                                For Each sisdetc In chttc1
-                                    gjqwtr = sisdetc.Split(",")
-                                    If gjqwtr.Contains(CStr(yuty2 + 2)) Then
-                                        gjsnbet = gjqwtr
-                                        For Each zhnhjzei As Integer In gjsnbet
-                                            If zhnhjzei < maxgj Then
-                                                maxgj = zhnhjzei
+                            ' holds seat + 2. nextRowFirst becomes that row's smallest number and
+                            ' nextRowFree its smallest still-free number.
+                            If rowEnds.Contains(seat) = True Then
+                                onNextRow = True
+                                nextRow = New String(0) {}
+                                For Each oneRow In rowTexts
+                                    rowSeats = oneRow.Split(",")
+                                    If rowSeats.Contains(CStr(seat + 2)) Then
+                                        nextRow = rowSeats
+                                        For Each n As Integer In nextRow
+                                            If n < nextRowFirst Then
+                                                nextRowFirst = n
                                             End If
                                         Next
                                         Exit For
                                     End If
                                 Next
-                                For Each zhnhjzei As Integer In sheredjzw
-                                    If gjsnbet.Contains(zhnhjzei.ToString) Then
-                                        If zhnhjzei < minmun Then minmun = zhnhjzei
+                                For Each n As Integer In freeSeats
+                                    If nextRow.Contains(n.ToString) Then
+                                        If n < nextRowFree Then nextRowFree = n
                                     End If
                                 Next
                             Else
-                                maxgj = 90000000
-                                minmun = 90000000
-                                panduan = False
+                                nextRowFirst = 90000000
+                                nextRowFree = 90000000
+                                onNextRow = False
                             End If
                         Next
                     End If
@@ -318,25 +313,25 @@ Partial Public Class Form1
             For r = 1 To .Rows - 1
                 For c = 1 To .Cols - 1
                     If .Cell(r, c).MergeCell = True And .Cell(r, c).Comment <> "" Then
-                        etaa2 = .Cell(r, c).Comment.Substring(0, 1)
-                        chahc = .Cell(r, c).IntegerValue
-                        If etaa2 = "A" Then
+                        seatType = .Cell(r, c).Comment.Substring(0, 1)
+                        seatNo = .Cell(r, c).IntegerValue
+                        If seatType = "A" Then
                             ' A seat number with no name is blanked.
-                            If chtbb1.Contains(chahc.ToString) Then
-                                .Cell(r, c).Text = CStr(chtbb1.Item(chahc.ToString))
+                            If podiumNames.Contains(seatNo.ToString) Then
+                                .Cell(r, c).Text = podiumNames.Item(seatNo.ToString)
                             Else
                                 .Cell(r, c).Text = ""
                             End If
-                            .Cell(r, c).Tag = CStr(chahc)
+                            .Cell(r, c).Tag = seatNo
                         End If
-                        If etaa2 = "B" Then
-                            If chtaa1.Contains(chahc.ToString) Then
-                                .Cell(r, c).Text = CStr(chtaa1.Item(chahc.ToString))
+                        If seatType = "B" Then
+                            If hallNames.Contains(seatNo.ToString) Then
+                                .Cell(r, c).Text = hallNames.Item(seatNo.ToString)
                             Else
                                 .Cell(r, c).Text = ""
                             End If
 
-                            .Cell(r, c).Tag = CStr(chahc)
+                            .Cell(r, c).Tag = seatNo
                         End If
                     End If
                 Next
@@ -357,66 +352,65 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub tcmen()
         Try
-            Dim chtbb1 As New Collection
-            Dim chtaa1 As New Collection
-            Dim quqi As Integer = 1
-            Dim zcytty As Integer = 1
-            Dim et1 As String = ""
-            Dim etaa2 As String = ""
-            Dim yuty2 As Integer = 0
-            Dim chahc As Integer = 0
-            Dim wwww As String = ""
+            Dim podiumNames As New Collection
+            Dim hallNames As New Collection
+            Dim hallNo As Integer = 1
+            Dim podiumNo As Integer = 1
+            Dim msg As String = ""
+            Dim seatType As String = ""
+            Dim seatNo As Integer = 0
+            Dim person As String = ""
             ieuruew()
             With Grid2
-                Dim siot As Double
+                Dim k As Double
                 For so As Integer = 1 To .Rows - 1
-                    wwww = .Cell(so, 1).Text.Trim
-                    wwww = zstr(wwww)
+                    person = .Cell(so, 1).Text.Trim
+                    person = zstr(person)
                     If .Cell(so, 3).Text = "1" And Val(.Cell(so, 2).Text) > 0 Then
-                        For siot = 1 To Val(.Cell(so, 2).Text)
+                        For k = 1 To Val(.Cell(so, 2).Text)
                             If .Cell(so, 4).Text = "会场" Then
                                 ' Example: counts 2 and 1 give hall keys 1 and 2 to the first name
                                 ' and 3 to the second.
-                                chtaa1.Add(wwww, quqi)
-                                quqi = quqi + 1
+                                hallNames.Add(person, hallNo)
+                                hallNo = hallNo + 1
                             ElseIf .Cell(so, 4).Text = "主席台" Then
-                                chtbb1.Add(wwww, zcytty)
-                                zcytty = zcytty + 1
+                                podiumNames.Add(person, podiumNo)
+                                podiumNo = podiumNo + 1
                             End If
                         Next
                     End If
                 Next
             End With
-            et1 = "主席台入座：[" & zcytty - 1 & "]人" & hcf & "会场入座：[" & quqi - 1 & "]人" & hcf & "共入座：[" & quqi - 1 + zcytty - 1 & "]人" & hcf & hcf & "填充吗？"
-            If MsgBox(et1, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            msg = "主席台入座：[" & podiumNo - 1 & "]人" & hcf & "会场入座：[" & hallNo - 1 & "]人" & hcf & "共入座：[" & hallNo - 1 + podiumNo - 1 & "]人" & hcf & hcf & "填充吗？"
+            If MsgBox(msg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 With Grid3
                     .AutoRedraw = False
                     For row As Integer = 1 To .Rows - 1
                         For col As Integer = 1 To .Cols - 1
                             If .Cell(row, col).MergeCell = True And .Cell(row, col).Comment <> "" Then
-                                etaa2 = .Cell(row, col).Comment.Substring(0, 1)
-                                chahc = .Cell(row, col).IntegerValue
-                                If etaa2 = "A" Then
-                                    ' Only numbers 1..zcytty-1 have a name, so seats beyond the
+                                seatType = .Cell(row, col).Comment.Substring(0, 1)
+                                seatNo = .Cell(row, col).IntegerValue
+                                If seatType = "A" Then
+                                    ' Only numbers 1..podiumNo-1 have a name, so seats beyond the
                                     ' attendee count are blanked.
-                                    If chahc < zcytty And chahc > 0 Then
-                                        ' The key is the cell text, not chahc. A seat cell must
+                                    If seatNo < podiumNo And seatNo > 0 Then
+                                        ' The key is the cell text, not seatNo. A seat cell must
                                         ' therefore hold its number as plain digits, or Item
                                         ' throws and the Catch below shows the message.
-                                        .Cell(row, col).Text = chtbb1.Item(.Cell(row, col).Text)
+                                        .Cell(row, col).Text = podiumNames.Item(.Cell(row, col).Text)
                                     Else
                                         .Cell(row, col).Text = ""
                                     End If
-                                    .Cell(row, col).Tag = CStr(chahc)
+                                    .Cell(row, col).Tag = seatNo
                                 End If
 
-                                If etaa2 = "B" Then
-                                    If chahc < quqi And chahc > 0 Then
-                                        .Cell(row, col).Text = chtaa1.Item(.Cell(row, col).Text)
+                                If seatType = "B" Then
+                                    If seatNo < hallNo And seatNo > 0 Then
+                                        .Cell(row, col).Text = hallNames.Item(.Cell(row, col).Text)
                                     Else
                                         .Cell(row, col).Text = ""
                                     End If
-                                    .Cell(row, col).Tag = CStr(chahc)
+                                    .Cell(row, col).Tag = seatNo
                                 End If
                             End If
                         Next
@@ -440,26 +434,26 @@ Partial Public Class Form1
     ''' </summary>
     Private Function zstr(ByVal s As String) As String
 
-        Dim snntr As String = ""
+        Dim masked As String = ""
         Dim q As Integer = 1
         Dim zf As String = "********************************"
-        Dim f2, g2 As Integer
-        g2 = 0
-        f2 = s.Length
+        Dim length, stars As Integer
+        stars = 0
+        length = s.Length
         ' An empty name gives an empty string.
-        If f2 < 1 Then
+        If length < 1 Then
             Return ""
         Else
-            If f2 < 2 Then
+            If length < 2 Then
                 q = 1
             Else
-                If f2 = 3 Then
+                If length = 3 Then
                     q = 2
                 Else
-                    If f2 = 4 Then
+                    If length = 4 Then
                         q = 2
                     Else
-                        If f2 = 5 Then
+                        If length = 5 Then
                             q = 3
                         Else
                             ' Assigning to Integer rounds halves to even: 7 characters keep 4
@@ -470,10 +464,10 @@ Partial Public Class Form1
                 End If
             End If
         End If
-        g2 = s.Length - q
-        snntr = s.Substring(0, q)
-        snntr = snntr & zf.Substring(0, g2)
-        Return snntr
+        stars = s.Length - q
+        masked = s.Substring(0, q)
+        masked = masked & zf.Substring(0, stars)
+        Return masked
     End Function
 
     ''' <summary>
@@ -481,8 +475,6 @@ Partial Public Class Form1
     ''' with no Tag has not been filled and keeps its text.
     ''' </summary>
     Private Sub hctcmen()
-        Dim unts As String = ""
-        Dim hfzm As Integer = 0
         With Grid3
             .AutoRedraw = False
             For r = 1 To .Rows - 1
