@@ -242,21 +242,20 @@ Partial Public Class Form1
     '菜单中 移动到
     Private Sub mtoMen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mtoMen.Click
         Dim arow = Grid2.ActiveCell.Row
-        Dim ynrow As Integer = arow
         Dim mis As Integer = 0
         Dim toxu As Integer = -1
-        Dim pxz As String = ""
-        Dim tipdspk As String = ""
-        Dim fxaz As Integer = 0
+        Dim prompt As String = ""
+        Dim answer As String = ""
+        Dim direction As Integer = 0
         If arow < 0 Then
             Exit Sub
         End If
-        pxz = "当前[" & Grid2.ActiveCell.Text & "]序号是：" & arow & " 你想将移动到第：" & vbCrLf & vbCrLf & "请在下面输入[1-" & Grid2.Rows - 1 & "]之间的数字"
-        tipdspk = (InputBox(pxz, "请输入", ""))
-        If tipdspk = "" Then
+        prompt = "当前[" & Grid2.ActiveCell.Text & "]序号是：" & arow & " 你想将移动到第：" & vbCrLf & vbCrLf & "请在下面输入[1-" & Grid2.Rows - 1 & "]之间的数字"
+        answer = InputBox(prompt, "请输入", "")
+        If answer = "" Then
             Exit Sub
         End If
-        toxu = Val(tipdspk)
+        toxu = Val(answer)
         ' Only targets from 1 to Rows-2 are accepted, so the last grid row is never a move target.
         If toxu < 1 Or toxu >= Grid2.Rows - 1 Then
             MsgBox("请在下面输入[1-" & Grid2.Rows - 1 & "]之间的数字")
@@ -266,28 +265,28 @@ Partial Public Class Form1
             Exit Sub
         End If
         If arow > toxu Then
-            fxaz = -1
+            direction = -1
         Else
-            fxaz = 1
+            direction = 1
         End If
         mis = arow
         ' The row moves one step at a time by swapping adjacent rows, and the rows in between
         ' shift by one. Moving row 5 to row 2 swaps 5 with 4, then 4 with 3, then 3 with 2.
-        For xu As Integer = arow To toxu Step fxaz
+        For xu As Integer = arow To toxu Step direction
             If xu = toxu Then
                 Exit For
             End If
             Dim dcell, ucell As String
             dcell = ""
             ucell = ""
-            If mis + fxaz >= 0 And mis + fxaz <= Grid2.Rows - 1 Then
+            If mis + direction >= 0 And mis + direction <= Grid2.Rows - 1 Then
             Else
                 Exit For
             End If
             For i As Integer = 1 To 4
                 dcell = Grid2.Cell(xu, i).Text
-                Grid2.Cell(xu, i).Text = Grid2.Cell(xu + fxaz, i).Text
-                Grid2.Cell(xu + fxaz, i).Text = dcell
+                Grid2.Cell(xu, i).Text = Grid2.Cell(xu + direction, i).Text
+                Grid2.Cell(xu + direction, i).Text = dcell
             Next
 
         Next
@@ -394,7 +393,7 @@ Partial Public Class Form1
 
         Next
 
-        ToolShjch.Text = "   参会人数共：[" & zrenshu.ToString & "]人，" _
+        ToolShjch.Text = "   参会人数共：[" & zrenshu & "]人，" _
             & "其中主席台[" & zjrenshu & "]人，会场[" & hcrenshu & "]人"
 
 
@@ -573,7 +572,6 @@ Partial Public Class Form1
     End Sub
     '设置会场座位号
     Private Sub SehMItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SehMItem.Click
-        Dim i, j As Integer
         Dim s As FlexCell.Selection = Grid3.Selection
         s.MergeCells = True
         s.WrapText = True

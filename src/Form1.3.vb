@@ -38,7 +38,7 @@ Partial Public Class Form1
         Dim w1, w2 As Integer
         i = Grid3.ActiveCell.Row
         j = Grid3.ActiveCell.Col
-        Dim tc As Boolean, tr, tf As Integer
+        Dim tr, tf As Integer
         Dim ca, ra, fa As Integer
         tr = Grid3.Selection.LastRow
         ra = Grid3.Selection.LastCol
@@ -54,7 +54,6 @@ Partial Public Class Form1
                 MsgBox("已经到最顶了")
                 Exit Sub
             Else
-                tc = Grid3.Cell(i - ca, j).MergeCell
                 For k = tf To ra
                     ' Every column the selection spans is checked, not just the active cell's
                     ' column.
@@ -162,28 +161,24 @@ Partial Public Class Form1
     Public Sub zdbzwh()
         Dim zws, s As Integer
         Dim darr As Selection
-        Dim ee As Boolean
         zws = 0
         s = 0
         darr = Grid3.Selection
         s = darr.FirstRow
         For k = darr.FirstCol To darr.LastCol
             If Grid3.Cell(s, k).MergeCell Then
-                ee = (Grid3.Cell(s, k).Comment <> "")
-                If ee Then
+                If Grid3.Cell(s, k).Comment <> "" Then
                     zws = zws + 1
                 End If
             End If
         Next
-        ee = zws < 1
-        If ee Then
+        If zws < 1 Then
             MsgBox("请选择一行座位再进行自动编号！")
             Exit Sub
         End If
         darr = Nothing
         ' Parity picks the routine because an odd row has one centre seat and an even row has two.
-        ee = (zws Mod 2 = 0)
-        If ee Then
+        If zws Mod 2 = 0 Then
             zhss(zws, s)
         Else
             zhds(zws, s)
@@ -196,27 +191,23 @@ Partial Public Class Form1
     Public Sub zdbzwh1()
         Dim zws, s As Integer
         Dim darr As Selection
-        Dim ee As Boolean
         zws = 0
         s = 0
         darr = Grid3.Selection
         s = darr.FirstRow
         For k = darr.FirstCol To darr.LastCol
             If Grid3.Cell(s, k).MergeCell Then
-                ee = (Grid3.Cell(s, k).Comment <> "")
-                If ee Then
+                If Grid3.Cell(s, k).Comment <> "" Then
                     zws = zws + 1
                 End If
             End If
         Next
-        ee = zws < 1
-        If ee Then
+        If zws < 1 Then
             MsgBox("请选择一行座位再进行自动编号！")
             Exit Sub
         End If
         darr = Nothing
-        ee = (zws Mod 2 = 0)
-        If ee Then
+        If zws Mod 2 = 0 Then
             zhss1(zws, s)
         Else
             zhds1(zws, s)
@@ -234,16 +225,13 @@ Partial Public Class Form1
         maxh = 0
         Dim maxxh As Integer = 0
         Dim darr As Selection
-        Dim ee As Boolean
         darr = Grid3.Selection
         s = darr.FirstRow
         For i = darr.FirstCol To darr.LastCol
             If Grid3.Cell(s, i).MergeCell = True Then
-                ee = (Grid3.Cell(s, i).Comment <> "")
-                If ee Then
+                If Grid3.Cell(s, i).Comment <> "" Then
                     maxxh = Grid3.Cell(s, i).IntegerValue
-                    ee = maxxh > maxh
-                    If ee Then
+                    If maxxh > maxh Then
                         maxh = maxxh
                     End If
                 End If
@@ -501,7 +489,7 @@ Partial Public Class Form1
         fontFamilys = MyFont.Families
         listFontLength = fontFamilys.Length
         For i = listFontLength - 1 To 0 Step -1
-            Me.Comfont.Items.Add(fontFamilys(i).Name.ToString())
+            Me.Comfont.Items.Add(fontFamilys(i).Name)
         Next
         For i = 0 To fontsize.Count - 1
             Sizecom.Items.Add(fontsize(i))
@@ -515,8 +503,6 @@ Partial Public Class Form1
     Private Sub setfont(ByVal s As String)
         Try
             Dim tr, ta, tf, tc As Integer
-            Dim ff As Selection
-            Dim color1 As System.Drawing.Color
             tr = Grid3.Selection.LastRow
             ta = Grid3.Selection.LastCol
             tf = Grid3.Selection.FirstRow
@@ -533,7 +519,6 @@ Partial Public Class Form1
             If s = "b" Then bolBut.Checked = bolBut.Checked = False
             If s = "i" Then ItaBut.Checked = ItaBut.Checked = False
             If s = "u" Then UnlBut.Checked = UnlBut.Checked = False
-            ff = Grid3.Selection
             For i = tf To tr
                 For j = tc To ta
                     If Grid3.Cell(i, j).MergeCell Then
@@ -546,7 +531,6 @@ Partial Public Class Form1
                     End If
                 Next
             Next
-            ff = Nothing
 
             Grid3.AutoRedraw = True
             Grid3.Refresh()

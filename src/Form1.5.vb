@@ -66,11 +66,11 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub NulzwMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NulzwMenuItem.Click
 
-        Dim tj As String = ""
+        Dim lx As String = ""
         Dim tjmsg As String
         Dim xzh As Integer = 0
-        Dim rna As String = ""
-        Dim untb As New ArrayList
+        Dim removedText As String = ""
+        Dim removed As New ArrayList
 
         Dim ii As Integer = 0
 
@@ -107,12 +107,12 @@ Partial Public Class Form1
                 If Grid3.Cell(j, i).MergeCell And Grid3.Cell(j, i).Comment <> "" Then
 
                     xzh = Grid3.Cell(j, i).IntegerValue
-                    tj = Grid3.Cell(j, i).Comment.Substring(0, 1)
+                    lx = Grid3.Cell(j, i).Comment.Substring(0, 1)
 
-                    If tj = "B" And xzh = 0 And Val(Grid3.Cell(j, i).Tag) > 0 Then
+                    If lx = "B" And xzh = 0 And Val(Grid3.Cell(j, i).Tag) > 0 Then
 
-                        rna = rna & Grid3.Cell(j, i).Tag & ","
-                        untb.Add(Grid3.Cell(j, i).Tag)
+                        removedText = removedText & Grid3.Cell(j, i).Tag & ","
+                        removed.Add(Grid3.Cell(j, i).Tag)
 
                     End If
 
@@ -122,7 +122,7 @@ Partial Public Class Form1
         Next
 
 
-        tjmsg = "是否需要将后面的座次号自动调整?" & hcf & "如不调整，原来在" & rna & "中的人员将跳过，不安排入座。"
+        tjmsg = "是否需要将后面的座次号自动调整?" & hcf & "如不调整，原来在" & removedText & "中的人员将跳过，不安排入座。"
 
 
         ' Declining leaves the emptied seats at 0 and later numbers unchanged, so gaps remain.
@@ -138,15 +138,15 @@ Partial Public Class Form1
                 If Grid3.Cell(j, i).MergeCell And Grid3.Cell(j, i).Comment <> "" Then
 
                     xzh = Grid3.Cell(j, i).IntegerValue
-                    tj = Grid3.Cell(j, i).Comment.Substring(0, 1)
+                    lx = Grid3.Cell(j, i).Comment.Substring(0, 1)
 
                     ' Each B seat moves down by the count of removed numbers below it, e.g. with 3
                     ' and 5 removed, seat 7 becomes 5 and seat 4 becomes 3. Empty seats stay 0, and
                     ' their Tag becomes 0 because their number is now taken out.
                     cou = 0
 
-                    If tj = "B" Then
-                        For Each lt As Integer In untb
+                    If lx = "B" Then
+                        For Each lt As Integer In removed
                             If xzh > lt Then
                                 cou = cou + 1
                             End If

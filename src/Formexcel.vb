@@ -70,16 +70,16 @@ Public Class Formexcel
         Comyy.Items.Clear()
         Comyy.Text = ""
 
-        Dim sheefi() As String = GetExcelSheetNames(Labexpl.Text)
+        Dim sheetNames() As String = GetExcelSheetNames(Labexpl.Text)
 
-        If sheefi Is Nothing Then
+        If sheetNames Is Nothing Then
             Exit Sub
         End If
 
 
-        For Each yyshe As String In sheefi
+        For Each sheet As String In sheetNames
 
-            Comyy.Items.Add(yyshe)
+            Comyy.Items.Add(sheet)
 
         Next
 
