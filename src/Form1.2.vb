@@ -41,7 +41,7 @@ Partial Public Class Form1
         getfont()
 
         TabControl1.SelectedIndex = 0
-        TButnew.ToolTipText = "保存名单"
+        TButsave.ToolTipText = "保存名单"
         TButhczw.ToolTipText = "打开名单"
         BjMenuItem.Enabled = True
         CzMenuItem.Enabled = False
@@ -491,13 +491,13 @@ Partial Public Class Form1
                     spaper = True
                 End If
             End If
-            TButnew.ToolTipText = "保存会场"
+            TButsave.ToolTipText = "保存会场"
             TButhczw.ToolTipText = "打开会场"
             acgrid = Grid3
             BjMenuItem.Enabled = False
             CzMenuItem.Enabled = True
         Else
-            TButnew.ToolTipText = "保存名单"
+            TButsave.ToolTipText = "保存名单"
             TButhczw.ToolTipText = "打开名单"
             BjMenuItem.Enabled = True
             CzMenuItem.Enabled = False

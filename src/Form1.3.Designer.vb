@@ -27,8 +27,8 @@ Partial Class Form1
     Friend WithEvents ItaBut As System.Windows.Forms.ToolStripButton
     Friend WithEvents UnlBut As System.Windows.Forms.ToolStripButton
     Friend WithEvents ColBut As System.Windows.Forms.ToolStripButton
-    Friend WithEvents TButnew As System.Windows.Forms.ToolStripButton
     Friend WithEvents TButsave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TButsaveas As System.Windows.Forms.ToolStripButton
     Friend WithEvents TButnewfile As System.Windows.Forms.ToolStripButton
     Friend WithEvents SehMItemzxt As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SesMItemzxt As System.Windows.Forms.ToolStripMenuItem

@@ -42,7 +42,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Saves to the remembered path, asking only when there is none.
     ''' </summary>
-    Private Sub TButnew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TButnew.Click '保存文件
+    Private Sub TButsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TButsave.Click '保存文件
         If Me.TabControl1.SelectedIndex = 0 Then
             svmd("s")
         ElseIf Me.TabControl1.SelectedIndex = 1 Then
@@ -517,7 +517,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Always asks for a new file name.
     ''' </summary>
-    Private Sub TButsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TButsave.Click
+    Private Sub TButsaveas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TButsaveas.Click
         If Me.TabControl1.SelectedIndex = 0 Then
             svmd("o")
         ElseIf Me.TabControl1.SelectedIndex = 1 Then

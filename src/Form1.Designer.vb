@@ -28,8 +28,8 @@ Partial Class Form1
         Me.TButnewfile = New System.Windows.Forms.ToolStripButton()
         Me.TButexcel = New System.Windows.Forms.ToolStripButton()
         Me.TButhczw = New System.Windows.Forms.ToolStripButton()
-        Me.TButnew = New System.Windows.Forms.ToolStripButton()
         Me.TButsave = New System.Windows.Forms.ToolStripButton()
+        Me.TButsaveas = New System.Windows.Forms.ToolStripButton()
         Me.TButprint = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.Comfont = New System.Windows.Forms.ToolStripComboBox()
@@ -214,7 +214,7 @@ Partial Class Form1
         Me.AMenuItem.Size = New System.Drawing.Size(112, 22)
         Me.AMenuItem.Text = "关于(&A)"
         'ToolStrip1
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TButnewfile, Me.TButexcel, Me.TButhczw, Me.TButnew, Me.TButsave, Me.TButprint, Me.ToolStripSeparator7, Me.Comfont, Me.Sizecom, Me.bolBut, Me.ItaBut, Me.UnlBut, Me.ColBut, Me.TjButton, Me.tjLabel})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TButnewfile, Me.TButexcel, Me.TButhczw, Me.TButsave, Me.TButsaveas, Me.TButprint, Me.ToolStripSeparator7, Me.Comfont, Me.Sizecom, Me.bolBut, Me.ItaBut, Me.UnlBut, Me.ColBut, Me.TjButton, Me.tjLabel})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1070, 25)
@@ -243,21 +243,21 @@ Partial Class Form1
         Me.TButhczw.Size = New System.Drawing.Size(23, 22)
         Me.TButhczw.Text = "打开"
         Me.TButhczw.ToolTipText = "打开会场"
-        'TButnew
-        Me.TButnew.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.TButnew.Image = My.Resources.Resources.save
-        Me.TButnew.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.TButnew.Name = "TButnew"
-        Me.TButnew.Size = New System.Drawing.Size(23, 22)
-        Me.TButnew.Text = "保存"
-        Me.TButnew.ToolTipText = "保存"
         'TButsave
         Me.TButsave.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.TButsave.Image = My.Resources.Resources.lsave
+        Me.TButsave.Image = My.Resources.Resources.save
         Me.TButsave.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TButsave.Name = "TButsave"
         Me.TButsave.Size = New System.Drawing.Size(23, 22)
-        Me.TButsave.Text = "另存为"
+        Me.TButsave.Text = "保存"
+        Me.TButsave.ToolTipText = "保存"
+        'TButsaveas
+        Me.TButsaveas.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.TButsaveas.Image = My.Resources.Resources.lsave
+        Me.TButsaveas.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.TButsaveas.Name = "TButsaveas"
+        Me.TButsaveas.Size = New System.Drawing.Size(23, 22)
+        Me.TButsaveas.Text = "另存为"
         'TButprint
         Me.TButprint.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
         Me.TButprint.Image = CType(resources.GetObject("TButprint.Image"), System.Drawing.Image)

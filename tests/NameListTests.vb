@@ -179,7 +179,7 @@ Public Class NameListTests
                 F.TMall.PerformClick()
                 F.Grid2.Cell(2, 4).Text = "主席台"
                 Using d = Answer(path)
-                    F.TButsave.PerformClick()
+                    F.TButsaveas.PerformClick()
                 End Using
                 F.Grid2.Rows = 1
                 Using d = Answer(path)
@@ -190,7 +190,7 @@ Public Class NameListTests
                 Assert.Equal(10, F.Grid2.Rows)
 
                 F.Grid2.Cell(1, 1).Text = "赵六"
-                F.TButnew.PerformClick()
+                F.TButsave.PerformClick()
                 F.Grid2.Rows = 1
                 Using d = Answer(path)
                     F.TButhczw.PerformClick()

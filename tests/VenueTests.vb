@@ -267,7 +267,7 @@ Public Class VenueTests
                 OnSeats(10, 10, 11, 13, F.SehMItem)
                 OnSeats(20, 10, 21, 13, F.SehMItemzxt)
                 Using d = Answer(path)
-                    F.TButsave.PerformClick()
+                    F.TButsaveas.PerformClick()
                 End Using
                 NewVenue()
                 Assert.False(G.Cell(10, 10).MergeCell)
@@ -283,7 +283,7 @@ Public Class VenueTests
                 F.Radhx.Checked = True
                 F.Button1.PerformClick()
                 Using d = Answer(path.Replace(".hcb", "-2.hcb"))
-                    F.TButsave.PerformClick()
+                    F.TButsaveas.PerformClick()
                 End Using
                 NewVenue()
                 Using d = Answer(path.Replace(".hcb", "-2.hcb"))
