@@ -264,10 +264,8 @@ Partial Public Class Form1
                                     ' to the lowest free seat, so every member is seated.
                                     seat = seat + stepSize
                                     If Not freeSeats.Contains(seat) Then seat = freeSeats.Item(0)
-                                    If freeSeats.Contains(seat) Then
-                                        hallNames.Add(person, seat)
-                                        freeSeats.Remove(seat)
-                                    End If
+                                    hallNames.Add(person, seat)
+                                    freeSeats.Remove(seat)
                                     ' A step of 1 is used once, then the step goes back to 2.
                                     If stepSize = 1 Then
                                         stepSize = 2
